@@ -1,0 +1,27 @@
+#!/usr/bin/env bash
+# Installs and starts what H2540MT needs on a Debian machine: Mono, Xvfb, a Japanese font,
+# PostgreSQL (role and database h2540mt, schema src/db/schema.sql) and CUPS with the cups-pdf queue "PDF".
+set -euo pipefail
+cd "$(dirname "$0")"
+export DEBIAN_FRONTEND=noninteractive
+pkgs="mono-complete xvfb xauth fonts-ipafont-gothic postgresql cups printer-driver-cups-pdf poppler-utils"
+missing=""
+for p in $pkgs; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
+if [ -n "$missing" ]; then apt-get update -q && apt-get install -y -q $missing; fi
+
+# PostgreSQL
+ver=$(ls /usr/lib/postgresql | sort -n | tail -1)
+pg_ctlcluster "$ver" main status >/dev/null 2>&1 || pg_ctlcluster "$ver" main start
+for i in $(seq 1 30); do su postgres -c "psql -tAc 'SELECT 1'" >/dev/null 2>&1 && break; sleep 1; done
+psql_su() { su postgres -c "psql -v ON_ERROR_STOP=1 -tAc \"$1\""; }
+[ "$(psql_su "SELECT 1 FROM pg_roles WHERE rolname='h2540mt'")" = 1 ] || psql_su "CREATE ROLE h2540mt LOGIN CREATEDB PASSWORD 'h2540mt'"
+[ "$(psql_su "SELECT 1 FROM pg_database WHERE datname='h2540mt'")" = 1 ] || su postgres -c "createdb -O h2540mt h2540mt"
+if [ "$(PGPASSWORD=h2540mt psql -h localhost -U h2540mt -d h2540mt -tAc "SELECT 1 FROM pg_tables WHERE tablename='syohn'")" != 1 ]; then
+  PGPASSWORD=h2540mt psql -q -h localhost -U h2540mt -d h2540mt -v ON_ERROR_STOP=1 -f src/db/schema.sql
+fi
+
+# CUPS and the cups-pdf queue (its output lands in ~/PDF)
+pgrep -x cupsd >/dev/null || /usr/sbin/cupsd
+for i in $(seq 1 30); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 1; done
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
+lpadmin -d PDF

@@ -1,0 +1,97 @@
+Imports GrapeCity.ActiveReports.Viewer.Win
+Imports GrapeCity.ActiveReports.Export.Pdf.Section
+
+''' <summary>
+''' 帳票の出力画面。開くと gdtbMain(今の行順)で rptH2540MT を作成し、gintPrintType に従って
+''' 1:プレビュー表示(閉じるまで表示。ビューアの[印刷]で gstrPrinterNm に印刷)、
+''' 2:gstrPrinterNm(空なら通常使うプリンター)に印刷して閉じる、
+''' 3:gobjCommDB.mstrCSV_Write_File_Name にPDFを書き出して閉じる。
+''' 作成中はメイン画面のFキーパネルの進捗バーを進める。
+''' </summary>
+Public Class mFrmRptPrint
+    Inherits Form
+
+    Private ReadOnly mViewer As New Viewer() With {.Dock = DockStyle.Fill}
+    Private ReadOnly mlblStatus As New Label() With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter}
+    Private mReport As rptH2540MT
+    Private mMain As frmH2540MT
+    Private mintRowsDone As Integer
+
+    Public Sub New()
+        StartPosition = FormStartPosition.CenterParent
+        ShowInTaskbar = False
+    End Sub
+
+    Private Sub mFrmRptPrint_Load(sender As Object, e As EventArgs) Handles Me.Load
+        mMain = Application.OpenForms.OfType(Of frmH2540MT)().FirstOrDefault()
+
+        If gintPrintType = 1 Then
+            Text = gHeaderTitle & " 明細印刷"
+            Size = New Size(1240, 900)
+            mViewer.PrinterName = gstrPrinterNm
+            Controls.Add(mViewer)
+        Else
+            Text = gHeaderTitle
+            FormBorderStyle = FormBorderStyle.FixedDialog
+            ControlBox = False
+            ClientSize = New Size(320, 90)
+            mlblStatus.Text = If(gintPrintType = 3, "PDFを出力しています。", "印刷しています。")
+            Controls.Add(mlblStatus)
+        End If
+
+        Try
+            mReport = New rptH2540MT()
+            mReport.DataSource = gdtbMain
+            AddHandler mReport.Detail.Format, AddressOf Detail_Format
+            SetProgress(gdtbMain.Rows.Count, 0)
+            mReport.Run()
+            If gintPrintType = 1 Then mViewer.Document = mReport.Document
+        Catch ex As Exception
+            MessageBox.Show("帳票を作成できませんでした。" & vbCrLf & ex.Message, gHeaderTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            mReport = Nothing
+        End Try
+    End Sub
+
+    Private Sub mFrmRptPrint_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If gintPrintType = 1 AndAlso mReport IsNot Nothing Then Return
+
+        If mReport IsNot Nothing Then
+            Refresh()
+            Try
+                Select Case gintPrintType
+                    Case 2
+                        mReport.Document.Print(gstrPrinterNm)
+                    Case 3
+                        Dim pdf As New PdfExport()
+                        pdf.Export(mReport.Document, gobjCommDB.mstrCSV_Write_File_Name)
+                End Select
+            Catch ex As Exception
+                Dim what As String = If(gintPrintType = 3, "PDFを出力できませんでした。", "印刷できませんでした。")
+                MessageBox.Show(what & vbCrLf & ex.Message, gHeaderTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
+        End If
+        Close()
+    End Sub
+
+    Private Sub mFrmRptPrint_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If mReport IsNot Nothing Then
+            mViewer.Document = Nothing
+            mReport.Dispose()
+            mReport = Nothing
+        End If
+    End Sub
+
+    '明細1行を作るたびに進捗バーを進める
+    Private Sub Detail_Format(sender As Object, e As EventArgs)
+        mintRowsDone += 1
+        SetProgress(gdtbMain.Rows.Count, mintRowsDone)
+    End Sub
+
+    Private Sub SetProgress(total As Integer, done As Integer)
+        If mMain Is Nothing Then Return
+        mMain.CntFP.mcntFPintPbar(0) = total
+        mMain.CntFP.mcntFPintPbar(1) = done
+        mMain.CntFP.cntsubFP_Disp(6)
+    End Sub
+
+End Class

@@ -1,0 +1,93 @@
+' Stand-in for the vendor's section-report engine: paper, orientation, margins and the text/border enums.
+Imports System.Drawing.Printing
+
+Namespace GrapeCity.ActiveReports.Document.Section
+
+    Public Enum PageOrientation
+        Portrait = 1
+        Landscape = 2
+    End Enum
+
+    Public Enum TextAlignment
+        Left = 0
+        Right = 1
+        Center = 2
+    End Enum
+
+    Public Enum VerticalTextAlignment
+        Top = 0
+        Middle = 1
+        Bottom = 2
+    End Enum
+
+    Public Enum BorderLineStyle
+        None = 0
+        Solid = 1
+    End Enum
+
+    ''' <summary>Page margins in inches.</summary>
+    Public Class Margins
+        Public Property Left As Single = 1.0F
+        Public Property Right As Single = 1.0F
+        Public Property Top As Single = 1.0F
+        Public Property Bottom As Single = 1.0F
+    End Class
+
+    ''' <summary>
+    ''' Paper and layout of a report. PaperWidth/PaperHeight are the portrait size in inches; setting
+    ''' PaperKind fills them in for the usual sizes. Orientation Landscape turns the page sideways.
+    ''' </summary>
+    Public Class PageSettings
+        Private mPaperKind As PaperKind = PaperKind.A4
+
+        Public Property Orientation As PageOrientation = PageOrientation.Portrait
+        Public Property PaperWidth As Single = 8.27F
+        Public Property PaperHeight As Single = 11.69F
+        Public ReadOnly Property Margins As New Margins()
+
+        Public Property PaperKind As PaperKind
+            Get
+                Return mPaperKind
+            End Get
+            Set(value As PaperKind)
+                mPaperKind = value
+                Select Case value
+                    Case PaperKind.A3 : SetPaper(11.69F, 16.54F)
+                    Case PaperKind.A4 : SetPaper(8.27F, 11.69F)
+                    Case PaperKind.A5 : SetPaper(5.83F, 8.27F)
+                    Case PaperKind.B4 : SetPaper(10.12F, 14.33F)
+                    Case PaperKind.B5 : SetPaper(7.17F, 10.12F)
+                    Case PaperKind.Letter : SetPaper(8.5F, 11.0F)
+                    Case PaperKind.Legal : SetPaper(8.5F, 14.0F)
+                End Select
+            End Set
+        End Property
+
+        ''' <summary>The page as laid out and printed, in inches (width and height swapped for landscape).</summary>
+        Public ReadOnly Property PageSize As SizeF
+            Get
+                If Orientation = PageOrientation.Landscape Then Return New SizeF(PaperHeight, PaperWidth)
+                Return New SizeF(PaperWidth, PaperHeight)
+            End Get
+        End Property
+
+        Private Sub SetPaper(width As Single, height As Single)
+            PaperWidth = width
+            PaperHeight = height
+        End Sub
+
+        Friend Function Clone() As PageSettings
+            Dim c As New PageSettings()
+            c.mPaperKind = mPaperKind
+            c.Orientation = Orientation
+            c.PaperWidth = PaperWidth
+            c.PaperHeight = PaperHeight
+            c.Margins.Left = Margins.Left
+            c.Margins.Right = Margins.Right
+            c.Margins.Top = Margins.Top
+            c.Margins.Bottom = Margins.Bottom
+            Return c
+        End Function
+    End Class
+
+End Namespace

@@ -1,0 +1,247 @@
+' Stand-in for the vendor's section-report engine: the finished document, its page images and printing.
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Imaging
+Imports System.Runtime.InteropServices
+Imports Printing = System.Drawing.Printing
+Imports System.Drawing.Text
+Imports GrapeCity.ActiveReports.Document.Section
+Imports GrapeCity.ActiveReports.SectionReportModel
+
+Namespace GrapeCity.ActiveReports.Document
+
+    ''' <summary>
+    ''' What a SectionReport made when it ran: one Bitmap per page in Pages, drawn at Dpi dots per
+    ''' inch over the whole sheet, plus what was drawn on each page (used for the PDF text layer).
+    ''' </summary>
+    Public Class SectionDocument
+        Implements IDisposable
+
+        Public Const Dpi As Integer = 100
+
+        Public Property Name As String = ""
+        Public ReadOnly Property Pages As New List(Of Image)
+        Private mPageSettings As New PageSettings()
+        Private mRunDateTime As Date
+
+        ''' <summary>The report's page settings at the time it ran.</summary>
+        Public ReadOnly Property PageSettings As PageSettings
+            Get
+                Return mPageSettings
+            End Get
+        End Property
+
+        Public ReadOnly Property RunDateTime As Date
+            Get
+                Return mRunDateTime
+            End Get
+        End Property
+
+        Friend ReadOnly PageItems As New List(Of List(Of PageItem))
+
+        Friend Sub Begin(settings As PageSettings)
+            Clear()
+            mPageSettings = settings.Clone()
+            mRunDateTime = Date.Now
+        End Sub
+
+        Friend Function AddPage() As List(Of PageItem)
+            Dim items As New List(Of PageItem)
+            PageItems.Add(items)
+            Return items
+        End Function
+
+        ''' <summary>Fills in the page information and draws every page into Pages.</summary>
+        Friend Sub Render()
+            Dim size As SizeF = PageSettings.PageSize
+            For p As Integer = 0 To PageItems.Count - 1
+                For Each item As PageItem In PageItems(p)
+                    If item.InfoFormat IsNot Nothing Then
+                        item.Text = ReportInfo.Resolve(item.InfoFormat, p + 1, PageItems.Count, RunDateTime)
+                    End If
+                Next
+                Dim bmp As New Bitmap(CInt(Math.Round(size.Width * Dpi)), CInt(Math.Round(size.Height * Dpi)))
+                bmp.SetResolution(Dpi, Dpi)
+                Using g As Graphics = Graphics.FromImage(bmp)
+                    g.Clear(Color.White)
+                    PageRenderer.Draw(g, PageItems(p), Dpi)
+                End Using
+                Pages.Add(Compact(bmp))
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' A page drawn only in greys (the usual case) is kept as an 8-bit greyscale image, a quarter
+        ''' of the memory and the same pixels; a page with colour is kept as it is.
+        ''' </summary>
+        Private Shared Function Compact(bmp As Bitmap) As Bitmap
+            Dim rect As New Rectangle(0, 0, bmp.Width, bmp.Height)
+            Dim src As BitmapData = bmp.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
+            Dim argb(bmp.Width * bmp.Height - 1) As Integer
+            For y As Integer = 0 To bmp.Height - 1
+                Marshal.Copy(src.Scan0 + y * src.Stride, argb, y * bmp.Width, bmp.Width)
+            Next
+            bmp.UnlockBits(src)
+            Dim grey(argb.Length - 1) As Byte
+            For i As Integer = 0 To argb.Length - 1
+                Dim v As Integer = argb(i)
+                Dim b As Integer = v And &HFF
+                If ((v >> 8) And &HFF) <> b OrElse ((v >> 16) And &HFF) <> b Then Return bmp
+                grey(i) = CByte(b)
+            Next
+            Dim result As New Bitmap(bmp.Width, bmp.Height, PixelFormat.Format8bppIndexed)
+            result.SetResolution(bmp.HorizontalResolution, bmp.VerticalResolution)
+            Dim palette As ColorPalette = result.Palette
+            For i As Integer = 0 To 255
+                palette.Entries(i) = Color.FromArgb(i, i, i)
+            Next
+            result.Palette = palette
+            Dim dst As BitmapData = result.LockBits(rect, ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
+            For y As Integer = 0 To bmp.Height - 1
+                Marshal.Copy(grey, y * bmp.Width, dst.Scan0 + y * dst.Stride, bmp.Width)
+            Next
+            result.UnlockBits(dst)
+            bmp.Dispose()
+            Return result
+        End Function
+
+        ''' <summary>
+        ''' Prints every page on the named printer (the default printer when the name is empty),
+        ''' one page image per sheet. Throws InvalidPrinterException when the printer is not usable.
+        ''' </summary>
+        Public Sub Print(printerName As String)
+            If Pages.Count = 0 Then Return
+            Using pd As New Printing.PrintDocument()
+                If Not String.IsNullOrEmpty(printerName) Then
+                    ' Mono throws NullReferenceException when an unknown name is set, so it is checked first.
+                    If Not Printing.PrinterSettings.InstalledPrinters.Cast(Of String)().Contains(printerName) Then
+                        Throw New InvalidOperationException("Settings to access printer '" & printerName & "' are not valid.")
+                    End If
+                    pd.PrinterSettings.PrinterName = printerName
+                End If
+                If Not pd.PrinterSettings.IsValid Then Throw New Printing.InvalidPrinterException(pd.PrinterSettings)
+                pd.DocumentName = If(String.IsNullOrEmpty(Name), "SectionReport", Name)
+                pd.PrintController = New Printing.StandardPrintController()
+                pd.DefaultPageSettings.Landscape = (PageSettings.Orientation = PageOrientation.Landscape)
+                For Each ps As Printing.PaperSize In pd.PrinterSettings.PaperSizes
+                    If ps.Kind = PageSettings.PaperKind AndAlso ps.Kind <> Printing.PaperKind.Custom Then
+                        pd.DefaultPageSettings.PaperSize = ps
+                        Exit For
+                    End If
+                Next
+                Dim index As Integer = 0
+                Dim sheet As SizeF = PageSettings.PageSize
+                AddHandler pd.PrintPage,
+                    Sub(sender As Object, e As Printing.PrintPageEventArgs)
+                        ' Units are 1/100 inch from the printable area's corner; the image covers the whole
+                        ' sheet. The sheet size is our own: Mono reports PageBounds unrotated for landscape.
+                        e.Graphics.PageUnit = GraphicsUnit.Display
+                        e.Graphics.DrawImage(Pages(index), New RectangleF(-e.PageSettings.HardMarginX, -e.PageSettings.HardMarginY,
+                                                                          sheet.Width * 100, sheet.Height * 100))
+                        index += 1
+                        e.HasMorePages = index < Pages.Count
+                    End Sub
+                pd.Print()
+            End Using
+        End Sub
+
+        Private Sub Clear()
+            For Each img As Image In Pages
+                img.Dispose()
+            Next
+            Pages.Clear()
+            PageItems.Clear()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Clear()
+        End Sub
+    End Class
+
+End Namespace
+
+Namespace GrapeCity.ActiveReports.Document.Section
+
+    ''' <summary>One thing drawn on a page: a text box (Bounds, inches from the sheet's corner) or a line (P1 to P2).</summary>
+    Friend Class PageItem
+        Public Bounds As RectangleF
+        Public Text As String
+        Public InfoFormat As String
+        Public Font As Font
+        Public ForeColor As Color
+        Public BackColor As Color
+        Public Alignment As TextAlignment
+        Public VerticalAlignment As VerticalTextAlignment
+        Public Border As Border
+        Public IsLine As Boolean
+        Public P1 As PointF
+        Public P2 As PointF
+        Public LineWeight As Single
+    End Class
+
+    Friend Module PageRenderer
+
+        Private Const Padding As Single = 0.03F    ' inches between a box's side and its text
+
+        Public Sub Draw(g As Graphics, items As List(Of PageItem), dpi As Single)
+            g.TextRenderingHint = TextRenderingHint.AntiAlias
+            g.SmoothingMode = SmoothingMode.None
+            Dim fonts As New Dictionary(Of String, Font)
+            Try
+                For Each item As PageItem In items
+                    If item.IsLine Then
+                        Using pen As New Pen(item.ForeColor, Math.Max(1.0F, item.LineWeight * dpi / 96.0F))
+                            g.DrawLine(pen, item.P1.X * dpi, item.P1.Y * dpi, item.P2.X * dpi, item.P2.Y * dpi)
+                        End Using
+                        Continue For
+                    End If
+                    Dim r As New RectangleF(item.Bounds.X * dpi, item.Bounds.Y * dpi, item.Bounds.Width * dpi, item.Bounds.Height * dpi)
+                    If item.BackColor.A > 0 Then
+                        Using b As New SolidBrush(item.BackColor)
+                            g.FillRectangle(b, r)
+                        End Using
+                    End If
+                    If Not String.IsNullOrEmpty(item.Text) Then
+                        Using sf As New StringFormat(), b As New SolidBrush(item.ForeColor)
+                            sf.Alignment = If(item.Alignment = TextAlignment.Right, StringAlignment.Far,
+                                           If(item.Alignment = TextAlignment.Center, StringAlignment.Center, StringAlignment.Near))
+                            sf.LineAlignment = If(item.VerticalAlignment = VerticalTextAlignment.Bottom, StringAlignment.Far,
+                                               If(item.VerticalAlignment = VerticalTextAlignment.Middle, StringAlignment.Center, StringAlignment.Near))
+                            sf.FormatFlags = StringFormatFlags.LineLimit
+                            sf.Trimming = StringTrimming.Character
+                            Dim textRect As RectangleF = RectangleF.Inflate(r, -Padding * dpi, 0)
+                            g.DrawString(item.Text, PixelFont(fonts, item.Font, dpi), b, textRect, sf)
+                        End Using
+                    End If
+                    DrawBorder(g, item.Border, r)
+                Next
+            Finally
+                For Each f As Font In fonts.Values
+                    f.Dispose()
+                Next
+            End Try
+        End Sub
+
+        ''' <summary>The font at its point size for this resolution, whatever dpi the Graphics reports.</summary>
+        Private Function PixelFont(cache As Dictionary(Of String, Font), f As Font, dpi As Single) As Font
+            Dim key As String = f.FontFamily.Name & "|" & f.SizeInPoints & "|" & CInt(f.Style)
+            Dim pf As Font = Nothing
+            If Not cache.TryGetValue(key, pf) Then
+                pf = New Font(f.FontFamily, f.SizeInPoints * dpi / 72.0F, f.Style, GraphicsUnit.Pixel)
+                cache.Add(key, pf)
+            End If
+            Return pf
+        End Function
+
+        Private Sub DrawBorder(g As Graphics, border As Border, r As RectangleF)
+            If border Is Nothing Then Return
+            Using pen As New Pen(border.Color, 1.0F)
+                If border.LeftStyle <> BorderLineStyle.None Then g.DrawLine(pen, r.Left, r.Top, r.Left, r.Bottom)
+                If border.TopStyle <> BorderLineStyle.None Then g.DrawLine(pen, r.Left, r.Top, r.Right, r.Top)
+                If border.RightStyle <> BorderLineStyle.None Then g.DrawLine(pen, r.Right, r.Top, r.Right, r.Bottom)
+                If border.BottomStyle <> BorderLineStyle.None Then g.DrawLine(pen, r.Left, r.Bottom, r.Right, r.Bottom)
+            End Using
+        End Sub
+
+    End Module
+
+End Namespace
