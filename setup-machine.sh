@@ -15,8 +15,9 @@ pg_ctlcluster "$ver" main status >/dev/null 2>&1 || pg_ctlcluster "$ver" main st
 for i in $(seq 1 30); do su postgres -c "psql -tAc 'SELECT 1'" >/dev/null 2>&1 && break; sleep 1; done
 psql_su() { su postgres -c "psql -v ON_ERROR_STOP=1 -tAc \"$1\""; }
 [ "$(psql_su "SELECT 1 FROM pg_roles WHERE rolname='h2540mt'")" = 1 ] || psql_su "CREATE ROLE h2540mt LOGIN CREATEDB PASSWORD 'h2540mt'"
+psql_su "ALTER ROLE h2540mt CREATEDB" >/dev/null
 [ "$(psql_su "SELECT 1 FROM pg_database WHERE datname='h2540mt'")" = 1 ] || su postgres -c "createdb -O h2540mt h2540mt"
-if [ "$(PGPASSWORD=h2540mt psql -h localhost -U h2540mt -d h2540mt -tAc "SELECT 1 FROM pg_tables WHERE tablename='syohn'")" != 1 ]; then
+if [ "$(PGPASSWORD=h2540mt psql -h localhost -U h2540mt -d h2540mt -tAc "SELECT 1 FROM pg_tables WHERE schemaname='public' AND tablename='syohn'")" != 1 ]; then
   PGPASSWORD=h2540mt psql -q -h localhost -U h2540mt -d h2540mt -v ON_ERROR_STOP=1 -f src/db/schema.sql
 fi
 

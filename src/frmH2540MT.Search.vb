@@ -55,11 +55,11 @@ Partial Public Class frmH2540MT
     End Function
 
     ''' <summary>
-    ''' 日付項目を yyyymmdd に変換する。空や存在しない日付はメッセージを出して False。
+    ''' 日付項目(入力できる形は日付テキストボックスと同じ)を yyyymmdd に変換する。空や存在しない日付はメッセージを出して False。
     ''' </summary>
     Private Function fnc日付チェック(ByVal txtDate As TextBox, ByRef intDate As Integer) As Boolean
         Dim dtmDate As Date
-        If Not Date.TryParseExact(txtDate.Text, "yyyy/MM/dd", Nothing, Globalization.DateTimeStyles.None, dtmDate) Then
+        If Not Date.TryParseExact(txtDate.Text, {"yyyy/MM/dd", "yyyy/M/d", "yyyyMMdd"}, Nothing, Globalization.DateTimeStyles.None, dtmDate) Then
             MessageBox.Show(gudt項目Data(CInt(txtDate.Tag)).mstrMemo1.Trim, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             txtDate.Focus()
             Return False

@@ -20,6 +20,7 @@ Public Class mFrmRptPrint
     Public Sub New()
         StartPosition = FormStartPosition.CenterParent
         ShowInTaskbar = False
+        KeyPreview = True
     End Sub
 
     Private Sub mFrmRptPrint_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -27,7 +28,8 @@ Public Class mFrmRptPrint
 
         If gintPrintType = 1 Then
             Text = gHeaderTitle & " 明細印刷"
-            Size = New Size(1240, 900)
+            Dim area As Rectangle = Screen.FromControl(Me).WorkingArea
+            Size = New Size(Math.Min(1240, area.Width), Math.Min(900, area.Height))
             mViewer.PrinterName = gstrPrinterNm
             Controls.Add(mViewer)
         Else
@@ -71,6 +73,11 @@ Public Class mFrmRptPrint
             End Try
         End If
         Close()
+    End Sub
+
+    'プレビューは Esc でも閉じる
+    Private Sub mFrmRptPrint_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then Close()
     End Sub
 
     Private Sub mFrmRptPrint_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

@@ -27,8 +27,8 @@ Public Class rptH2540MT
         New String() {"JAN_NM", "ZAIKO_KOSU", "WEEK2", "WEEK2_URIAGE", "WEEK2_ZAIKO", "WEEK2_SYOKARITU", "DKIN", "BAIHEN_UKIN", Nothing},
         New String() {Nothing, "SYOKARITU", "WEEK3", "WEEK3_URIAGE", "WEEK3_ZAIKO", "WEEK3_SYOKARITU", Nothing, Nothing, Nothing}}
 
-    Private ReadOnly mFont As New Font("MS Gothic", 8.0F)
-    Private ReadOnly mTitleFont As New Font("MS Gothic", 14.0F, FontStyle.Bold)
+    Private Shared ReadOnly mFont As New Font("MS Gothic", 8.0F)
+    Private Shared ReadOnly mTitleFont As New Font("MS Gothic", 14.0F, FontStyle.Bold)
 
     Public Sub New()
         Document.Name = gHeaderTitle

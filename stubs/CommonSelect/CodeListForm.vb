@@ -67,7 +67,7 @@ Namespace CommonSelect
             Controls.Add(pnlButtons)
             AcceptButton = btnOK
             CancelButton = btnCancel
-            ClientSize = New Size(420, 440)
+            ClientSize = New Size(440, 440)
             MinimumSize = New Size(360, 240)
             StartPosition = FormStartPosition.CenterParent
             MaximizeBox = False

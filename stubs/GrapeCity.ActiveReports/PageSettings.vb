@@ -34,16 +34,28 @@ Namespace GrapeCity.ActiveReports.Document.Section
     End Class
 
     ''' <summary>
-    ''' Paper and layout of a report. PaperWidth/PaperHeight are the portrait size in inches; setting
-    ''' PaperKind fills them in for the usual sizes. Orientation Landscape turns the page sideways.
+    ''' Paper and layout of a report. PaperWidth/PaperHeight are the portrait size in inches, set from
+    ''' PaperKind (A3, A4, A5, B4, B5, Letter, Legal). Orientation Landscape turns the page sideways.
     ''' </summary>
     Public Class PageSettings
         Private mPaperKind As PaperKind = PaperKind.A4
+        Private mPaperWidth As Single = 8.27F
+        Private mPaperHeight As Single = 11.69F
 
         Public Property Orientation As PageOrientation = PageOrientation.Portrait
-        Public Property PaperWidth As Single = 8.27F
-        Public Property PaperHeight As Single = 11.69F
         Public ReadOnly Property Margins As New Margins()
+
+        Public ReadOnly Property PaperWidth As Single
+            Get
+                Return mPaperWidth
+            End Get
+        End Property
+
+        Public ReadOnly Property PaperHeight As Single
+            Get
+                Return mPaperHeight
+            End Get
+        End Property
 
         Public Property PaperKind As PaperKind
             Get
@@ -72,16 +84,16 @@ Namespace GrapeCity.ActiveReports.Document.Section
         End Property
 
         Private Sub SetPaper(width As Single, height As Single)
-            PaperWidth = width
-            PaperHeight = height
+            mPaperWidth = width
+            mPaperHeight = height
         End Sub
 
         Friend Function Clone() As PageSettings
             Dim c As New PageSettings()
             c.mPaperKind = mPaperKind
             c.Orientation = Orientation
-            c.PaperWidth = PaperWidth
-            c.PaperHeight = PaperHeight
+            c.mPaperWidth = mPaperWidth
+            c.mPaperHeight = mPaperHeight
             c.Margins.Left = Margins.Left
             c.Margins.Right = Margins.Right
             c.Margins.Top = Margins.Top

@@ -106,7 +106,7 @@ Namespace GrapeCity.ActiveReports.Document
 
         ''' <summary>
         ''' Prints every page on the named printer (the default printer when the name is empty),
-        ''' one page image per sheet. Throws InvalidPrinterException when the printer is not usable.
+        ''' one page image per sheet. Throws when the printer is unknown or not usable.
         ''' </summary>
         Public Sub Print(printerName As String)
             If Pages.Count = 0 Then Return
@@ -121,15 +121,22 @@ Namespace GrapeCity.ActiveReports.Document
                 If Not pd.PrinterSettings.IsValid Then Throw New Printing.InvalidPrinterException(pd.PrinterSettings)
                 pd.DocumentName = If(String.IsNullOrEmpty(Name), "SectionReport", Name)
                 pd.PrintController = New Printing.StandardPrintController()
-                pd.DefaultPageSettings.Landscape = (PageSettings.Orientation = PageOrientation.Landscape)
-                For Each ps As Printing.PaperSize In pd.PrinterSettings.PaperSizes
-                    If ps.Kind = PageSettings.PaperKind AndAlso ps.Kind <> Printing.PaperKind.Custom Then
-                        pd.DefaultPageSettings.PaperSize = ps
-                        Exit For
-                    End If
-                Next
-                Dim index As Integer = 0
                 Dim sheet As SizeF = PageSettings.PageSize
+                Dim landscape As Boolean = PageSettings.Orientation = PageOrientation.Landscape
+                If landscape AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                    ' Mono sends CUPS sideways pages together with a "landscape" option, and CUPS then
+                    ' turns every page after the first once more; a sideways paper size prints them all alike.
+                    pd.DefaultPageSettings.PaperSize = New Printing.PaperSize(PageSettings.PaperKind.ToString(), CInt(sheet.Width * 100), CInt(sheet.Height * 100))
+                Else
+                    pd.DefaultPageSettings.Landscape = landscape
+                    For Each ps As Printing.PaperSize In pd.PrinterSettings.PaperSizes
+                        If ps.Kind = PageSettings.PaperKind AndAlso ps.Kind <> Printing.PaperKind.Custom Then
+                            pd.DefaultPageSettings.PaperSize = ps
+                            Exit For
+                        End If
+                    Next
+                End If
+                Dim index As Integer = 0
                 AddHandler pd.PrintPage,
                     Sub(sender As Object, e As Printing.PrintPageEventArgs)
                         ' Units are 1/100 inch from the printable area's corner; the image covers the whole
@@ -175,7 +182,6 @@ Namespace GrapeCity.ActiveReports.Document.Section
         Public IsLine As Boolean
         Public P1 As PointF
         Public P2 As PointF
-        Public LineWeight As Single
     End Class
 
     Friend Module PageRenderer
@@ -189,7 +195,7 @@ Namespace GrapeCity.ActiveReports.Document.Section
             Try
                 For Each item As PageItem In items
                     If item.IsLine Then
-                        Using pen As New Pen(item.ForeColor, Math.Max(1.0F, item.LineWeight * dpi / 96.0F))
+                        Using pen As New Pen(item.ForeColor, 1.0F)
                             g.DrawLine(pen, item.P1.X * dpi, item.P1.Y * dpi, item.P2.X * dpi, item.P2.Y * dpi)
                         End Using
                         Continue For
@@ -234,7 +240,7 @@ Namespace GrapeCity.ActiveReports.Document.Section
 
         Private Sub DrawBorder(g As Graphics, border As Border, r As RectangleF)
             If border Is Nothing Then Return
-            Using pen As New Pen(border.Color, 1.0F)
+            Using pen As New Pen(Color.Black, 1.0F)
                 If border.LeftStyle <> BorderLineStyle.None Then g.DrawLine(pen, r.Left, r.Top, r.Left, r.Bottom)
                 If border.TopStyle <> BorderLineStyle.None Then g.DrawLine(pen, r.Left, r.Top, r.Right, r.Top)
                 If border.RightStyle <> BorderLineStyle.None Then g.DrawLine(pen, r.Right, r.Top, r.Right, r.Bottom)

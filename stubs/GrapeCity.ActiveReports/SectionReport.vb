@@ -7,8 +7,8 @@ Namespace GrapeCity.ActiveReports
 
     ''' <summary>
     ''' A banded report: Run lays the page header at the top of each page and one detail band per
-    ''' row of DataSource (a DataTable in its row order, or a DataView in its view order) below it,
-    ''' starting a new page when the next band would cross the bottom margin. The result is Document.
+    ''' row of DataSource (a DataTable, in its row order) below it, starting a new page when the next
+    ''' band would cross the bottom margin. The result is Document.
     ''' </summary>
     Public Class SectionReport
         Implements IDisposable
@@ -33,10 +33,8 @@ Namespace GrapeCity.ActiveReports
                                 bandsOnPage = 0
                                 If header IsNot Nothing Then
                                     header.Bind(row)
-                                    If header.Visible Then
-                                        header.Emit(page, margins.Left, y)
-                                        y += header.Height
-                                    End If
+                                    header.Emit(page, margins.Left, y)
+                                    y += header.Height
                                 End If
                             End Sub
 
@@ -45,7 +43,6 @@ Namespace GrapeCity.ActiveReports
                 For Each row As DataRow In DataRows()
                     If page Is Nothing Then startPage(row)
                     detail.Bind(row)
-                    If Not detail.Visible Then Continue For
                     If bandsOnPage > 0 AndAlso y + detail.Height > bottom Then startPage(row)
                     detail.Emit(page, margins.Left, y)
                     y += detail.Height
@@ -61,10 +58,7 @@ Namespace GrapeCity.ActiveReports
             If TypeOf DataSource Is DataTable Then
                 Return DirectCast(DataSource, DataTable).Rows.Cast(Of DataRow)().Where(Function(r) r.RowState <> DataRowState.Deleted).ToList()
             End If
-            If TypeOf DataSource Is DataView Then
-                Return DirectCast(DataSource, DataView).Cast(Of DataRowView)().Select(Function(v) v.Row).ToList()
-            End If
-            Throw New NotSupportedException("DataSource must be a DataTable or a DataView.")
+            Throw New NotSupportedException("DataSource must be a DataTable.")
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose

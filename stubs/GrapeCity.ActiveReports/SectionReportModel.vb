@@ -8,9 +8,7 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
 
     ''' <summary>A band of the report. Height and control positions are in inches.</summary>
     Public MustInherit Class Section
-        Public Property Name As String
         Public Property Height As Single
-        Public Property Visible As Boolean = True
         Public ReadOnly Property Controls As New ControlCollection()
 
         ''' <summary>Raised each time the section is filled for a page or a data row, before it is placed.</summary>
@@ -25,7 +23,7 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
 
         Friend Sub Emit(page As List(Of PageItem), left As Single, top As Single)
             For Each c As ARControl In Controls
-                If c.Visible Then page.Add(c.ToItem(left, top))
+                page.Add(c.ToItem(left, top))
             Next
         End Sub
     End Class
@@ -46,12 +44,6 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
 
     Public Class ControlCollection
         Inherits Collection(Of ARControl)
-
-        Public Sub AddRange(controls As IEnumerable(Of ARControl))
-            For Each c As ARControl In controls
-                Add(c)
-            Next
-        End Sub
     End Class
 
     Public Class Border
@@ -59,7 +51,6 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         Public Property TopStyle As BorderLineStyle
         Public Property RightStyle As BorderLineStyle
         Public Property BottomStyle As BorderLineStyle
-        Public Property Color As Color = Color.Black
 
         Friend Function Clone() As Border
             Return DirectCast(MemberwiseClone(), Border)
@@ -68,10 +59,8 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
 
     ''' <summary>Base of everything placed on a section. Location and Size are in inches from the section's top-left.</summary>
     Public MustInherit Class ARControl
-        Public Property Name As String
         Public Property Location As PointF
         Public Property Size As SizeF
-        Public Property Visible As Boolean = True
 
         Friend Overridable Sub Bind(row As DataRow)
         End Sub
@@ -122,18 +111,22 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
     Public Class TextBox
         Inherits TextControl
 
+        Private mValue As Object
+
         Public Property DataField As String = ""
         Public Property OutputFormat As String = ""
-        Public Property Value As Object
+
+        ''' <summary>The DataField value of the row last bound (Nothing when the row lacks the column).</summary>
+        Public ReadOnly Property Value As Object
+            Get
+                Return mValue
+            End Get
+        End Property
 
         Friend Overrides Sub Bind(row As DataRow)
             If String.IsNullOrEmpty(DataField) Then Return
-            If row IsNot Nothing AndAlso row.Table.Columns.Contains(DataField) Then
-                Value = row(DataField)
-            Else
-                Value = Nothing
-            End If
-            Text = FormatValue(Value)
+            mValue = If(row IsNot Nothing AndAlso row.Table.Columns.Contains(DataField), row(DataField), Nothing)
+            Text = FormatValue(mValue)
         End Sub
 
         Private Function FormatValue(v As Object) As String
@@ -175,7 +168,7 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         End Function
     End Class
 
-    ''' <summary>A straight line from (X1, Y1) to (X2, Y2), inches within the section; LineWeight in 1/96 inch.</summary>
+    ''' <summary>A thin straight line from (X1, Y1) to (X2, Y2), inches within the section (Location and Size are not used).</summary>
     Public Class Line
         Inherits ARControl
 
@@ -183,12 +176,11 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         Public Property Y1 As Single
         Public Property X2 As Single
         Public Property Y2 As Single
-        Public Property LineWeight As Single = 1.0F
         Public Property LineColor As Color = Color.Black
 
         Friend Overrides Function ToItem(left As Single, top As Single) As PageItem
             Return New PageItem With {
-                .IsLine = True, .ForeColor = LineColor, .LineWeight = LineWeight,
+                .IsLine = True, .ForeColor = LineColor,
                 .P1 = New PointF(left + X1, top + Y1), .P2 = New PointF(left + X2, top + Y2)}
         End Function
     End Class

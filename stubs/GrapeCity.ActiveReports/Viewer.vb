@@ -53,7 +53,7 @@ Namespace GrapeCity.ActiveReports.Viewer.Win
         End Property
 
         ''' <summary>The page shown, from 1; values outside the document are clamped.</summary>
-        Public Property CurrentPage As Integer
+        Private Property CurrentPage As Integer
             Get
                 Return mPage
             End Get
