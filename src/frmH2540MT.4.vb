@@ -96,6 +96,8 @@ Partial Public Class frmH2540MT
 
         '画面定義Xmlデータ取得
         subXml_画面定義_Read()
+        ' A broken definition has shown message 90 and closed the form; nothing after this may run.
+        If Me.IsDisposed Then Exit Sub
 
         'メインデータテーブルの設定
         subMainDataTable_Set()
@@ -112,9 +114,10 @@ Partial Public Class frmH2540MT
 
         '明細部の ORDER から並べる
         For Each hcCl In mrsMEISAI.ColumnHeaders(0).Cells
-            ' Only header cells that have a SortCellName are added, each with ascending order.
+            ' Only header cells that have a SortCellName are added, with no order yet, so the first
+            ' click on a header sorts ascending.
             If hcCl IsNot Nothing AndAlso Not String.IsNullOrEmpty(hcCl.SortCellName) Then
-                mMEISAI_Order.Add(hcCl.SortCellName, "ASC")
+                mMEISAI_Order.Add(hcCl.SortCellName, "")
             End If
         Next hcCl
 

@@ -3,7 +3,7 @@ Imports Oracle.DataAccess.Client
 ''' <summary>
 ''' The tickable code + name list shared by this program's own selection dialogs (クラス・レポート・品番).
 ''' The derived dialog reads the rows, says which codes were ticked before and takes the result;
-''' this form shows them, Space toggles the selected rows, Enter = OK, Esc = Cancel.
+''' this form shows them; Space (the list's own key) toggles a tick, Enter = OK, Esc = Cancel.
 ''' OK sets mblnOutFlag True and hands every listed row with its tick to subStore; Cancel or the
 ''' close box leaves mblnOutFlag False and the members as they were.
 ''' </summary>
@@ -33,10 +33,9 @@ Public MustInherit Class mFrm選択Base
             .GridLines = True
             .HideSelection = False
             .HeaderStyle = ColumnHeaderStyle.Nonclickable
-            .Columns.Add("コード", 110)
-            .Columns.Add("名称", 280)
+            .Columns.Add("コード", 90)
+            .Columns.Add("名称", 320)
         End With
-        AddHandler lvwList.KeyDown, AddressOf lvwList_KeyDown
 
         Dim pnlButtons As New FlowLayoutPanel With {
             .Dock = DockStyle.Bottom, .Height = 40, .FlowDirection = FlowDirection.RightToLeft, .Padding = New Padding(4)}
@@ -133,16 +132,6 @@ Public MustInherit Class mFrm選択Base
         For Each itm As ListViewItem In lvwList.Items
             itm.Checked = blnTick
         Next
-    End Sub
-
-    Private Sub lvwList_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
-        If e.KeyCode = Keys.Space Then
-            For Each itm As ListViewItem In lvwList.SelectedItems
-                itm.Checked = Not itm.Checked
-            Next
-            e.Handled = True
-            e.SuppressKeyPress = True
-        End If
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs)

@@ -20,7 +20,7 @@ Namespace CommonSelect
     ''' <summary>
     ''' A dialog listing code + name rows of one master. The program keeps one instance and shows it
     ''' again and again, so the list is read afresh each time the form becomes visible.
-    ''' Ticking (selection dialogs): Space toggles the selected rows, Enter = OK returns every row
+    ''' Ticking (selection dialogs): Space (the list's own key) toggles a tick, Enter = OK returns every row
     ''' with its tick. Picking (master lookup): Enter or a double-click returns the selected row.
     ''' Esc or the close box returns nothing (mblnOutFlag False).
     ''' </summary>
@@ -48,10 +48,9 @@ Namespace CommonSelect
                 .GridLines = True
                 .HideSelection = False
                 .HeaderStyle = ColumnHeaderStyle.Nonclickable
-                .Columns.Add("コード", 90, HorizontalAlignment.Right)
-                .Columns.Add("名称", 280)
+                .Columns.Add("コード", 90)
+                .Columns.Add("名称", 320)
             End With
-            AddHandler lvwList.KeyDown, AddressOf lvwList_KeyDown
             AddHandler lvwList.DoubleClick, AddressOf lvwList_DoubleClick
 
             Dim pnlButtons As New FlowLayoutPanel With {
@@ -168,16 +167,6 @@ Namespace CommonSelect
             For Each itm As ListViewItem In lvwList.Items
                 itm.Checked = blnTick
             Next
-        End Sub
-
-        Private Sub lvwList_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
-            If mblnTick AndAlso e.KeyCode = Keys.Space Then
-                For Each itm As ListViewItem In lvwList.SelectedItems
-                    itm.Checked = Not itm.Checked
-                Next
-                e.Handled = True
-                e.SuppressKeyPress = True
-            End If
         End Sub
 
         Private Sub lvwList_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)

@@ -30,8 +30,8 @@ Namespace H8221MT
             MaximizeBox = False
             StartPosition = FormStartPosition.CenterScreen
 
-            Dim lblMaker As New Label With {.Text = "メーカー： " & intMaker.ToString(), .Location = New Point(16, 16), .AutoSize = True}
-            Dim lblHinban As New Label With {.Text = "品番　　： " & strHinban, .Location = New Point(16, 44), .AutoSize = True}
+            Dim lblMaker As New Label With {.Text = "メーカー：" & intMaker.ToString(), .Location = New Point(16, 16), .AutoSize = True}
+            Dim lblHinban As New Label With {.Text = "品番：" & strHinban, .Location = New Point(16, 44), .AutoSize = True}
             Dim btnClose As New Button With {.Text = "閉じる", .Location = New Point(264, 88), .Size = New Size(80, 28)}
             AddHandler btnClose.Click, Sub() Close()
 

@@ -27,7 +27,6 @@ Namespace H8410MT
                 .AllowUserToDeleteRows = False
                 .RowHeadersVisible = False
                 .SelectionMode = DataGridViewSelectionMode.FullRowSelect
-                .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
             End With
             btnClose.Text = "閉じる"
             btnClose.Size = New Size(84, 28)
@@ -93,6 +92,7 @@ Namespace H8410MT
             For Each strCol As String In {"店舗", "商品コード", "売価", "投入日"}
                 dgvList.Columns(strCol).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             Next
+            dgvList.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         End Sub
 
     End Class

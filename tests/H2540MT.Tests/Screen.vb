@@ -21,11 +21,11 @@ Public MustInherit Class ScreenTest
     Protected Sub New()
         Using cnn As New OracleConnection(ConnString("postgres"))
             cnn.Open()
-            Exec(cnn, "DROP DATABASE IF EXISTS " & TestDb)
+            Exec(cnn, "DROP DATABASE IF EXISTS " & TestDb & " WITH (FORCE)")
             Exec(cnn, "CREATE DATABASE " & TestDb)
         End Using
-        For Each sql As String In File.ReadAllText(Path.Combine(AppDir, "db", "schema.sql")).Split(";"c)
-            If sql.Split({vbLf}, StringSplitOptions.None).Any(Function(l) l.Trim <> "" AndAlso Not l.Trim.StartsWith("--")) Then Sql(sql)
+        For Each statement As String In File.ReadAllText(Path.Combine(AppDir, "db", "schema.sql")).Split(";"c)
+            If statement.Split({vbLf}, StringSplitOptions.None).Any(Function(l) l.Trim <> "" AndAlso Not l.Trim.StartsWith("--")) Then Sql(statement)
         Next
         Directory.CreateDirectory(Path.Combine(AppDir, "INI"))
         File.Delete(Path.Combine(AppDir, "INI", "H2540MT_ファーストセラー.xml"))
@@ -38,7 +38,7 @@ Public MustInherit Class ScreenTest
     End Sub
 
     Protected Shared Function ConnString(ByVal db As String) As String
-        Return "Host=localhost;Port=5432;Database=" & db & ";Username=h2540mt;Password=h2540mt"
+        Return "Host=localhost;Port=5432;Database=" & db & ";Username=h2540mt;Password=h2540mt;Pooling=false"
     End Function
 
     Private Shared Sub Exec(ByVal cnn As OracleConnection, ByVal sql As String)
@@ -82,6 +82,7 @@ Public MustInherit Class ScreenTest
 
     ''' <summary>Starts the program's screen as Sub Main would, in a fresh state.</summary>
     Protected Sub StartScreen()
+        If Timers.Count = 0 Then AnswerMessages()
         gobjCommDB = New clsCommDB.clsCommDB
         mcnnMate = New OracleConnection
         Form = New frmH2540MT
@@ -127,20 +128,25 @@ Public MustInherit Class ScreenTest
     ''' A message box is answered by OK and its text kept in Messages.
     ''' </summary>
     Protected Sub Answer(Of TForm As Form)(ByVal action As Action(Of TForm))
-        Dim timer As New Timer With {.Interval = 50}
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    Dim dialog = Application.OpenForms.OfType(Of TForm)().FirstOrDefault(Function(f) f.Visible AndAlso f IsNot Form)
                                    If dialog Is Nothing Then Return
                                    timer.Stop()
                                    timer.Dispose()
-                                   action(dialog)
+                                   Try
+                                       action(dialog)
+                                   Catch ex As Exception
+                                       Failures.Add(ex)
+                                       dialog.Close()
+                                   End Try
                                End Sub
         timer.Start()
     End Sub
 
     ''' <summary>Answers every message box that opens from now on with OK, keeping its text.</summary>
-    Protected Sub AnswerMessages()
-        Dim timer As New Timer With {.Interval = 50}
+    Private Sub AnswerMessages()
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                        If box.GetType.Name <> "MessageBoxForm" OrElse Not box.Visible Then Continue For
@@ -153,7 +159,18 @@ Public MustInherit Class ScreenTest
         Timers.Add(timer)
     End Sub
 
-    Private ReadOnly Timers As New List(Of Timer)
+    Private ReadOnly Timers As New List(Of System.Windows.Forms.Timer)
+    Private ReadOnly Failures As New List(Of Exception)
+
+    ''' <summary>The first control of type T inside a form, at any depth.</summary>
+    Protected Shared Function Find(Of T As Control)(ByVal root As Control) As T
+        For Each child As Control In root.Controls
+            If TypeOf child Is T Then Return CType(child, T)
+            Dim inner = Find(Of T)(child)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
 
     ''' <summary>Sends a key to the screen as the keyboard does (the form previews keys).</summary>
     Protected Sub KeyDown(ByVal key As Keys)
@@ -206,6 +223,7 @@ Public MustInherit Class ScreenTest
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         OnUi(Sub()
                  Timers.ForEach(Sub(t) t.Dispose())
+                 If Failures.Count > 0 Then Throw Failures(0)
                  If Form IsNot Nothing AndAlso Not Form.IsDisposed Then
                      Form.Close()
                      Form.Dispose()

@@ -55,7 +55,6 @@ Public Class ScreenTests
 
         File.WriteAllText(DefinitionFile, "<broken")
         OnUi(Sub()
-                 AnswerMessages()
                  StartScreen()
                  Assert.Contains("画面定義ファイルが読み込めません。", Messages)
                  Assert.True(Form.IsDisposed OrElse Not Form.Visible)
@@ -66,7 +65,6 @@ Public Class ScreenTests
     Public Sub OutputKeys_BeforeASearch_AskForASearchFirst()
         OnUi(Sub()
                  StartScreen()
-                 AnswerMessages()
                  For Each key As Integer In {5, 6, 7, 8}
                      Press(key)
                  Next
@@ -82,12 +80,11 @@ Public Class ScreenTests
         OnUi(Sub()
                  StartScreen()
                  Type("txt指定日", "2026/12/10")
+                 Press(12)
+                 Assert.Equal(1, Grid.RowCount)
                  Type("txtTanto", "7")
                  Ctl(Of RadioButton)("rbn_投入日").Checked = True
                  gudt検索条件.strMAKER_CD = "10" : gudt検索条件.intmaker_Sel = 1
-                 Press(12)
-                 Assert.Equal(1, Grid.RowCount)
-
                  Press(13)
                  Assert.Equal(1, Grid.RowCount)
                  Assert.Equal("", gudt検索条件.strMAKER_CD)

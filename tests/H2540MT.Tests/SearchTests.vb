@@ -80,7 +80,6 @@ Public Class SearchTests
         AddSales()
         OnUi(Sub()
                  StartScreen()
-                 AnswerMessages()
                  Type("txt指定日", "")
                  Press(12)
                  Pump(20)
@@ -120,7 +119,6 @@ Public Class SearchTests
     Public Sub SalesRange_RefusesFromAboveTo()
         OnUi(Sub()
                  StartScreen()
-                 AnswerMessages()
                  Answer(Of mFrm範囲指定)(Sub(d)
                                           Dim boxes = d.Controls.OfType(Of TextBox)().ToArray
                                           boxes(0).Text = "9" : boxes(1).Text = "3"
@@ -147,10 +145,8 @@ Public Class SearchTests
                  Dim tanto = Ctl(Of TextBox)("txtTanto")
                  tanto.Focus()
                  Answer(Of FrmMs_Get.mFrmMs_Get)(Sub(d)
-                                                     Dim list = d.Controls.OfType(Of ListView)().First
-                                                     list.Items(1).Selected = True
-                                                     list.Items(1).Focused = True
-                                                     GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New KeyEventArgs(Keys.Enter)})
+                                                     Find(Of ListView)(d).Items(1).Selected = True
+                                                     d.AcceptButton.PerformClick()
                                                  End Sub)
                  GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tanto, {New KeyEventArgs(Keys.Home)})
                  Assert.Equal("8", tanto.Text)
