@@ -34,7 +34,7 @@ Public MustInherit Class ScreenTest
             "<XmlDB接続>" & ConnString(TestDb) & "</XmlDB接続><Xml会社>1</Xml会社><Xml店舗>2</Xml店舗><Xml端末>3</Xml端末>" &
             "<Xml担当者>7</Xml担当者><Xml担当Level>1</Xml担当Level><XmlCSV_WRITE_PATH>/tmp</XmlCSV_WRITE_PATH>" &
             "<XmlCSV_WRITE_Last>0</XmlCSV_WRITE_Last><XmlCSV_WRITE_PATHLast>/tmp</XmlCSV_WRITE_PATHLast>" &
-            "<XmlPDF_PATH>/tmp</XmlPDF_PATH><Xml画像URL>" & AppDir & "/images/</Xml画像URL></XmlInitData>")
+            "<XmlPDF_PATH>/tmp</XmlPDF_PATH><Xml画像URL>file://" & AppDir & "/images/</Xml画像URL></XmlInitData>")
     End Sub
 
     Protected Shared Function ConnString(ByVal db As String) As String
