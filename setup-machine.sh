@@ -9,6 +9,18 @@ missing=""
 for p in $pkgs; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then apt-get update -q && apt-get install -y -q $missing; fi
 
+# The program's fonts (ＭＳ ゴシック, MS UI Gothic) are taken from IPAGothic, so Japanese text fits its labels.
+fontconf=/etc/fonts/conf.d/60-h2540mt-gothic.conf
+if [ ! -f "$fontconf" ]; then
+  {
+    echo '<?xml version="1.0"?><!DOCTYPE fontconfig SYSTEM "fonts.dtd"><fontconfig>'
+    for f in "ＭＳ ゴシック" "MS UI Gothic" "MS Gothic"; do
+      echo "  <alias binding=\"same\"><family>$f</family><prefer><family>IPAGothic</family></prefer></alias>"
+    done
+    echo '</fontconfig>'
+  } > "$fontconf"
+fi
+
 # PostgreSQL
 ver=$(ls /usr/lib/postgresql | sort -n | tail -1)
 pg_ctlcluster "$ver" main status >/dev/null 2>&1 || pg_ctlcluster "$ver" main start
