@@ -32,7 +32,7 @@ Partial Public Class frmH2540MT
                     Return False
                 End If
             End If
-            .int開始週 = Math.Max(1, fncCheck_CInt(txt開始週.Text))
+            .int開始週 = fncCheck_CInt(txt開始週.Text)
 
             .strMAKER2 = fncSQL_IN("MAKER", .strMAKER_CD)
             .strSIIRE2 = fncSQL_IN("SIIRE", .strSIIRE_CD)
