@@ -12,12 +12,6 @@ Public Class OutputTests
         Sql("INSERT INTO URIAGE_J VALUES (1, 1, 4900000000011, 20261208, 4, 2000, 3600)")
     End Sub
 
-    Private Sub Search()
-        StartScreen()
-        Type("txt指定日", "2026/12/10")
-        Press(12)
-    End Sub
-
     ''' <summary>Answers the save dialog with a file name (Nothing: Cancel).</summary>
     Private Sub SaveAs(ByVal fileName As String)
         Answer(Of Form)(Sub(d)
@@ -41,7 +35,7 @@ Public Class OutputTests
     Public Sub F8_WritesTitleHeaderAndRowsInGridOrder()
         Dim csv = TempFile("h2540mt_test.csv")
         OnUi(Sub()
-                 Search()
+                 StartAndSearch()
                  ClickHeader("URIAGE_KOSU")
                  ClickHeader("URIAGE_KOSU")
                  SaveAs(csv)
@@ -62,7 +56,7 @@ Public Class OutputTests
     Public Sub F8_CancelAndWrongExtension_TellTheirMessages()
         Dim txt = TempFile("h2540mt_test.txt")
         OnUi(Sub()
-                 Search()
+                 StartAndSearch()
                  SaveAs(Nothing)
                  Press(8)
                  Assert.Equal(1, gobjCommDB.mintCSV_Write_Status)
@@ -77,7 +71,7 @@ Public Class OutputTests
     Public Sub F7_WritesAPdfOfTheRows()
         Dim pdf = TempFile("h2540mt_test.pdf")
         OnUi(Sub()
-                 Search()
+                 StartAndSearch()
                  SaveAs(pdf)
                  Press(7)
                  Pump(50)
@@ -92,7 +86,7 @@ Public Class OutputTests
         Dim outDir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim started = Now.AddSeconds(-1)
         OnUi(Sub()
-                 Search()
+                 StartAndSearch()
                  Press(6)
                  Pump(50)
              End Sub)
@@ -109,7 +103,7 @@ Public Class OutputTests
     Public Sub F5_ShowsTheReportPagesInAViewer()
         Dim pages As Integer = 0
         OnUi(Sub()
-                 Search()
+                 StartAndSearch()
                  Answer(Of mFrmRptPrint)(Sub(d)
                                              Pump(20)
                                              pages = Find(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(d).Document.Pages.Count

@@ -11,12 +11,6 @@ Public Class RowActionTests
         AddProduct(4900000000028)
     End Sub
 
-    Private Sub Search()
-        StartScreen()
-        Type("txt指定日", "2026/12/10")
-        Press(12)
-    End Sub
-
     <Fact>
     Public Sub CurrentRowShowsItsPicture_ClickOpensTheViewer()
         Directory.CreateDirectory(Path.Combine(AppDir, "images", "10"))
@@ -25,7 +19,7 @@ Public Class RowActionTests
         End Using
         Dim shown As Size
         OnUi(Sub()
-                 Search()
+                 StartAndSearch()
                  Dim box = Ctl(Of PictureBox)("PictureBox1")
                  For i As Integer = 1 To 50
                      If box.Image IsNot Nothing Then Exit For
@@ -45,7 +39,7 @@ Public Class RowActionTests
     Public Sub DoubleClickOnARow_OpensTheDetailScreenOfItsMakerAndPartNumber()
         Dim rows As Integer = 0
         OnUi(Sub()
-                 Search()
+                 StartAndSearch()
                  Answer(Of H8410MT.frmH8410MT)(Sub(d)
                                                    Assert.Equal(10, d.mintMAKER)
                                                    Assert.Equal("AB-1", d.mstrHINBAN)
@@ -60,7 +54,7 @@ Public Class RowActionTests
     <Fact>
     Public Sub F9_StartsThePriceChangeWithMakerAndPartNumber_ScreenOffUntilItEnds()
         OnUi(Sub()
-                 Search()
+                 StartAndSearch()
                  Press(9)
                  Assert.False(Form.Enabled)
              End Sub)

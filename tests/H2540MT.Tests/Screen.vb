@@ -90,6 +90,13 @@ Public MustInherit Class ScreenTest
         Pump()
     End Sub
 
+    ''' <summary>Starts the screen and searches (F12) as of 2026/12/10.</summary>
+    Protected Sub StartAndSearch()
+        StartScreen()
+        Type("txt指定日", "2026/12/10")
+        Press(12)
+    End Sub
+
     Protected Shared Sub Pump(Optional ByVal times As Integer = 10)
         For i As Integer = 1 To times
             Application.DoEvents()
