@@ -57,10 +57,6 @@ Namespace CommonSelect
                 .Dock = DockStyle.Bottom, .Height = 40, .FlowDirection = FlowDirection.RightToLeft, .Padding = New Padding(4)}
             subAddButton(pnlButtons, btnCancel, "キャンセル", AddressOf btnCancel_Click)
             subAddButton(pnlButtons, btnOK, If(blnTick, "OK", "選択"), AddressOf btnOK_Click)
-            If blnTick Then
-                subAddButton(pnlButtons, New Button, "全解除", Sub() subTickAll(False))
-                subAddButton(pnlButtons, New Button, "全選択", Sub() subTickAll(True))
-            End If
 
             Controls.Add(lvwList)
             Controls.Add(pnlButtons)
@@ -161,12 +157,6 @@ Namespace CommonSelect
             btn.Size = New Size(84, 28)
             AddHandler btn.Click, handler
             pnl.Controls.Add(btn)
-        End Sub
-
-        Private Sub subTickAll(ByVal blnTick As Boolean)
-            For Each itm As ListViewItem In lvwList.Items
-                itm.Checked = blnTick
-            Next
         End Sub
 
         Private Sub lvwList_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)

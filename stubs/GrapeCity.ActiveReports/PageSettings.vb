@@ -35,7 +35,7 @@ Namespace GrapeCity.ActiveReports.Document.Section
 
     ''' <summary>
     ''' Paper and layout of a report. PaperWidth/PaperHeight are the portrait size in inches, set from
-    ''' PaperKind (A3, A4, A5, B4, B5, Letter, Legal). Orientation Landscape turns the page sideways.
+    ''' PaperKind (A4, the one paper the program uses). Orientation Landscape turns the page sideways.
     ''' </summary>
     Public Class PageSettings
         Private mPaperKind As PaperKind = PaperKind.A4
@@ -63,15 +63,7 @@ Namespace GrapeCity.ActiveReports.Document.Section
             End Get
             Set(value As PaperKind)
                 mPaperKind = value
-                Select Case value
-                    Case PaperKind.A3 : SetPaper(11.69F, 16.54F)
-                    Case PaperKind.A4 : SetPaper(8.27F, 11.69F)
-                    Case PaperKind.A5 : SetPaper(5.83F, 8.27F)
-                    Case PaperKind.B4 : SetPaper(10.12F, 14.33F)
-                    Case PaperKind.B5 : SetPaper(7.17F, 10.12F)
-                    Case PaperKind.Letter : SetPaper(8.5F, 11.0F)
-                    Case PaperKind.Legal : SetPaper(8.5F, 14.0F)
-                End Select
+                If value = PaperKind.A4 Then SetPaper(8.27F, 11.69F)
             End Set
         End Property
 

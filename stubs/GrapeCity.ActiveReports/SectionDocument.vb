@@ -1,7 +1,5 @@
 ' Stand-in for the vendor's section-report engine: the finished document, its page images and printing.
 Imports System.Drawing.Drawing2D
-Imports System.Drawing.Imaging
-Imports System.Runtime.InteropServices
 Imports Printing = System.Drawing.Printing
 Imports System.Drawing.Text
 Imports GrapeCity.ActiveReports.Document.Section
@@ -65,44 +63,9 @@ Namespace GrapeCity.ActiveReports.Document
                     g.Clear(Color.White)
                     PageRenderer.Draw(g, PageItems(p), Dpi)
                 End Using
-                Pages.Add(Compact(bmp))
+                Pages.Add(bmp)
             Next
         End Sub
-
-        ''' <summary>
-        ''' A page drawn only in greys (the usual case) is kept as an 8-bit greyscale image, a quarter
-        ''' of the memory and the same pixels; a page with colour is kept as it is.
-        ''' </summary>
-        Private Shared Function Compact(bmp As Bitmap) As Bitmap
-            Dim rect As New Rectangle(0, 0, bmp.Width, bmp.Height)
-            Dim src As BitmapData = bmp.LockBits(rect, ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
-            Dim argb(bmp.Width * bmp.Height - 1) As Integer
-            For y As Integer = 0 To bmp.Height - 1
-                Marshal.Copy(src.Scan0 + y * src.Stride, argb, y * bmp.Width, bmp.Width)
-            Next
-            bmp.UnlockBits(src)
-            Dim grey(argb.Length - 1) As Byte
-            For i As Integer = 0 To argb.Length - 1
-                Dim v As Integer = argb(i)
-                Dim b As Integer = v And &HFF
-                If ((v >> 8) And &HFF) <> b OrElse ((v >> 16) And &HFF) <> b Then Return bmp
-                grey(i) = CByte(b)
-            Next
-            Dim result As New Bitmap(bmp.Width, bmp.Height, PixelFormat.Format8bppIndexed)
-            result.SetResolution(bmp.HorizontalResolution, bmp.VerticalResolution)
-            Dim palette As ColorPalette = result.Palette
-            For i As Integer = 0 To 255
-                palette.Entries(i) = Color.FromArgb(i, i, i)
-            Next
-            result.Palette = palette
-            Dim dst As BitmapData = result.LockBits(rect, ImageLockMode.WriteOnly, PixelFormat.Format8bppIndexed)
-            For y As Integer = 0 To bmp.Height - 1
-                Marshal.Copy(grey, y * bmp.Width, dst.Scan0 + y * dst.Stride, bmp.Width)
-            Next
-            result.UnlockBits(dst)
-            bmp.Dispose()
-            Return result
-        End Function
 
         ''' <summary>
         ''' Prints every page on the named printer (the default printer when the name is empty),

@@ -5,7 +5,7 @@ Namespace GrapeCity.ActiveReports.Viewer.Win
 
     ''' <summary>
     ''' Shows a SectionDocument one page at a time in a scrollable area, with a toolbar to print,
-    ''' turn pages (also PageUp/PageDown), zoom, and a "n / total" page counter.
+    ''' turn pages (also PageUp/PageDown) and a "n / total" page counter; pages are shown at their natural size.
     ''' </summary>
     Public Class Viewer
         Inherits UserControl
@@ -15,28 +15,22 @@ Namespace GrapeCity.ActiveReports.Viewer.Win
         Private ReadOnly mPrevButton As New ToolStripButton("< 前頁")
         Private ReadOnly mNextButton As New ToolStripButton("次頁 >")
         Private ReadOnly mPageLabel As New ToolStripLabel()
-        Private ReadOnly mZoomOutButton As New ToolStripButton("縮小")
-        Private ReadOnly mZoomInButton As New ToolStripButton("拡大")
         Private ReadOnly mScrollPanel As New Panel() With {.Dock = DockStyle.Fill, .AutoScroll = True, .BackColor = SystemColors.AppWorkspace}
         Private ReadOnly mPicture As New PictureBox() With {.SizeMode = PictureBoxSizeMode.StretchImage, .BackColor = Color.White}
         Private mDocument As SectionDocument
         Private mPage As Integer
-        Private mZoom As Single = 1.0F
 
         ''' <summary>Printer used by Print and the toolbar's print button; empty means the default printer.</summary>
         Public Property PrinterName As String = ""
 
         Public Sub New()
-            mToolBar.Items.AddRange(New ToolStripItem() {mPrintButton, New ToolStripSeparator(), mPrevButton, mPageLabel, mNextButton,
-                                                         New ToolStripSeparator(), mZoomOutButton, mZoomInButton})
+            mToolBar.Items.AddRange(New ToolStripItem() {mPrintButton, New ToolStripSeparator(), mPrevButton, mPageLabel, mNextButton})
             mScrollPanel.Controls.Add(mPicture)
             Controls.Add(mScrollPanel)
             Controls.Add(mToolBar)
             AddHandler mPrintButton.Click, AddressOf PrintButton_Click
             AddHandler mPrevButton.Click, Sub() CurrentPage -= 1
             AddHandler mNextButton.Click, Sub() CurrentPage += 1
-            AddHandler mZoomOutButton.Click, Sub() SetZoom(mZoom / 1.25F)
-            AddHandler mZoomInButton.Click, Sub() SetZoom(mZoom * 1.25F)
             AddHandler mScrollPanel.Resize, Sub() PlacePicture()
             ShowPage()
         End Sub
@@ -85,18 +79,13 @@ Namespace GrapeCity.ActiveReports.Viewer.Win
             End Try
         End Sub
 
-        Private Sub SetZoom(zoom As Single)
-            mZoom = Math.Max(0.25F, Math.Min(4.0F, zoom))
-            ShowPage()
-        End Sub
-
         Private Sub ShowPage()
             Dim count As Integer = PageCount
             mPicture.Visible = count > 0
             If count > 0 Then
                 Dim img As Image = mDocument.Pages(mPage - 1)
                 mPicture.Image = img
-                mPicture.Size = New Size(CInt(img.Width * mZoom), CInt(img.Height * mZoom))
+                mPicture.Size = img.Size
                 mScrollPanel.AutoScrollPosition = Point.Empty
                 PlacePicture()
             Else

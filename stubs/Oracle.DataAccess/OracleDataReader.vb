@@ -6,7 +6,6 @@ Namespace Oracle.DataAccess.Client
     ''' <summary>Forward-only rows of a query. Columns are found by name regardless of case,
     ''' since PostgreSQL folds unquoted aliases to lower case.</summary>
     Public NotInheritable Class OracleDataReader
-        Implements IDisposable
 
         Private ReadOnly mCommand As NpgsqlCommand
         Private ReadOnly mReader As NpgsqlDataReader
@@ -28,12 +27,6 @@ Namespace Oracle.DataAccess.Client
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(ByVal index As Integer) As Object
-            Get
-                Return mReader.GetValue(index)
-            End Get
-        End Property
-
         Public Function GetOrdinal(ByVal name As String) As Integer
             If mOrdinals Is Nothing Then
                 mOrdinals = New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
@@ -46,29 +39,9 @@ Namespace Oracle.DataAccess.Client
             Throw New IndexOutOfRangeException("Column not found: " & name)
         End Function
 
-        Public ReadOnly Property FieldCount As Integer
-            Get
-                Return mReader.FieldCount
-            End Get
-        End Property
-
-        Public Function IsDBNull(ByVal i As Integer) As Boolean
-            Return mReader.IsDBNull(i)
-        End Function
-
-        Public ReadOnly Property HasRows As Boolean
-            Get
-                Return mReader.HasRows
-            End Get
-        End Property
-
         Public Sub Close()
             mReader.Close()
             mCommand.Dispose()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Close()
         End Sub
 
     End Class

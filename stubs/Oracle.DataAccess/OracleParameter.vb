@@ -29,10 +29,6 @@ Namespace Oracle.DataAccess.Client
             Return Add(New OracleParameter(name, value))
         End Function
 
-        Public Sub Clear()
-            mItems.Clear()
-        End Sub
-
         Public ReadOnly Property Count As Integer
             Get
                 Return mItems.Count
