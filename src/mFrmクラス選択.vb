@@ -1,9 +1,9 @@
 Imports Oracle.DataAccess.Client
 
 ''' <summary>
-''' クラス選択: ticks classes (SNAME MAIN 4) of the company with codes mintClass_S to mintClass_E.
-''' In: mudtClass_SET / mintClass_Max, the previous pick (may be Nothing / 0).
-''' Out on OK: one element per listed class, blnSEL = ticked, and mintClass_Max = their number.
+''' クラス選択: 会社のクラス(SNAME MAIN 4、コード mintClass_S～mintClass_E)にチェックを付ける。
+''' 入力: mudtClass_SET / mintClass_Max = 前回の選択(Nothing / 0 可)。
+''' OK 時: 一覧の一行ごとに一要素(blnSEL = チェック)、mintClass_Max = その件数。
 ''' </summary>
 Public Class mFrmクラス選択
     Inherits mFrm選択Base
@@ -18,13 +18,30 @@ Public Class mFrmクラス選択
                         New OracleParameter("CD_S", mintClass_S), New OracleParameter("CD_E", fncRangeEnd(mintClass_S, mintClass_E)))
     End Function
 
-    Protected Overrides Function fncPrevious() As IEnumerable(Of String)
-        Return If(mudtClass_SET, New gudtCD_SETDef() {}).Take(mintClass_Max).
-            Where(Function(u) u.blnSEL).Select(Function(u) u.intCd.ToString())
+    Protected Overrides Function fncPrevious() As List(Of String)
+        Dim lstCd As New List(Of String)
+        Dim intCnt As Integer
+
+        If mudtClass_SET Is Nothing Then Return lstCd
+        For intCnt = 0 To Math.Min(mintClass_Max, mudtClass_SET.Length) - 1
+            If mudtClass_SET(intCnt).blnSEL Then
+                lstCd.Add(mudtClass_SET(intCnt).intCd.ToString())
+            End If
+        Next intCnt
+        Return lstCd
     End Function
 
-    Protected Overrides Sub subStore(ByVal rows As List(Of 選択Row))
-        mudtClass_SET = rows.Select(Function(r) New gudtCD_SETDef With {.intCd = CInt(r.Code), .strNM = r.Name, .blnSEL = r.Ticked}).ToArray()
-        mintClass_Max = rows.Count
+    Protected Overrides Sub subStore(ByVal lstRow As List(Of 選択Row))
+        Dim udtSET(lstRow.Count - 1) As gudtCD_SETDef
+        Dim intCnt As Integer = 0
+
+        For Each objRow As 選択Row In lstRow
+            udtSET(intCnt).intCd = CInt(objRow.strCd)
+            udtSET(intCnt).strNM = objRow.strNM
+            udtSET(intCnt).blnSEL = objRow.blnSEL
+            intCnt = intCnt + 1
+        Next
+        mudtClass_SET = udtSET
+        mintClass_Max = lstRow.Count
     End Sub
 End Class

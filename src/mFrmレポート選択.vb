@@ -1,7 +1,7 @@
 ''' <summary>
-''' レポート選択: ticks report codes (SNAME MAIN 5) of the company.
-''' In: mstrReportCode, the comma list of codes picked before ("3,15"; Nothing or "" for none).
-''' Out on OK: mstrReportCode = the ticked codes in list order ("" for none), mintItemCount = how many.
+''' レポート選択: 会社のレポートコード(SNAME MAIN 5)にチェックを付ける。
+''' 入力: mstrReportCode = 前回のコードのカンマ区切り("3,15"、なしは Nothing か "")。
+''' OK 時: mstrReportCode = チェックしたコード(一覧順、なしは "")、mintItemCount = その件数。
 ''' </summary>
 Public Class mFrmレポート選択
     Inherits mFrm選択Base
@@ -13,13 +13,26 @@ Public Class mFrmレポート選択
         Return fncQuery("SELECT SUB AS CD, NM FROM SNAME WHERE KAISYA = :KAISYA AND MAIN = 5 ORDER BY SUB")
     End Function
 
-    Protected Overrides Function fncPrevious() As IEnumerable(Of String)
-        Return If(mstrReportCode, "").Split(","c).Where(Function(s) IsNumeric(s)).Select(Function(s) CLng(s).ToString())
+    Protected Overrides Function fncPrevious() As List(Of String)
+        Dim lstCd As New List(Of String)
+
+        For Each strCd As String In If(mstrReportCode, "").Split(","c)
+            If IsNumeric(strCd) Then
+                lstCd.Add(CLng(strCd).ToString())
+            End If
+        Next
+        Return lstCd
     End Function
 
-    Protected Overrides Sub subStore(ByVal rows As List(Of 選択Row))
-        Dim ticked = rows.Where(Function(r) r.Ticked).Select(Function(r) r.Code).ToList()
-        mstrReportCode = String.Join(",", ticked)
-        mintItemCount = ticked.Count
+    Protected Overrides Sub subStore(ByVal lstRow As List(Of 選択Row))
+        Dim lstCd As New List(Of String)
+
+        For Each objRow As 選択Row In lstRow
+            If objRow.blnSEL Then
+                lstCd.Add(objRow.strCd)
+            End If
+        Next
+        mstrReportCode = String.Join(",", lstCd)
+        mintItemCount = lstCd.Count
     End Sub
 End Class

@@ -1,12 +1,11 @@
 Imports Oracle.DataAccess.Client
 
 ''' <summary>
-''' 品番選択: ticks the distinct 品番 of the company's products (SYOHN, name = MAX(NM)), narrowed to
-''' the makers (or suppliers when gintSwitchMakerSiire &lt;&gt; 0) in mstrMakerList and the departments
-''' in mstrBumonList; an empty list means all.
-''' In: mudtBUMON_SET / mintBumon_Max, the previous pick (may be Nothing / 0).
-''' Out on OK: one element per listed 品番, blnBSEL = ticked, and mintBumon_Max = their number.
-''' mudtGROUP_SET and mintGroup_Max are passed through unchanged.
+''' 品番選択: 会社の商品(SYOHN)の品番(名称 = MAX(NM))にチェックを付ける。
+''' mstrMakerList のメーカー(gintSwitchMakerSiire &lt;&gt; 0 なら仕入先)と mstrBumonList の部門で絞る。空なら全件。
+''' 入力: mudtBUMON_SET / mintBumon_Max = 前回の選択(Nothing / 0 可)。
+''' OK 時: 一覧の一行ごとに一要素(blnBSEL = チェック)、mintBumon_Max = その件数。
+''' mudtGROUP_SET・mintGroup_Max はそのまま返す。
 ''' </summary>
 Public Class mFrm品番選択
     Inherits mFrm選択Base
@@ -19,35 +18,59 @@ Public Class mFrm品番選択
     Public mstrBumonList As String
 
     Protected Overrides Function fncReadRows() As List(Of 選択Row)
-        Dim params As New List(Of OracleParameter)
-        Dim strSQL As String =
-            "SELECT HINBAN AS CD, MAX(NM) AS NM FROM SYOHN WHERE KAISYA = :KAISYA AND LENGTH(TRIM(HINBAN)) > 0" &
-            fncInList(If(gintSwitchMakerSiire = 0, "MAKER", "SIIRE"), mstrMakerList, params) &
-            fncInList("BUMON", mstrBumonList, params) &
-            " GROUP BY HINBAN ORDER BY HINBAN"
-        Return fncQuery(strSQL, params.ToArray())
+        Dim lstParam As New List(Of OracleParameter)
+        Dim strSQL As String
+
+        strSQL = "SELECT HINBAN AS CD, MAX(NM) AS NM FROM SYOHN WHERE KAISYA = :KAISYA AND LENGTH(TRIM(HINBAN)) > 0"
+        If gintSwitchMakerSiire = 0 Then
+            strSQL = strSQL & fncInList("MAKER", mstrMakerList, lstParam)
+        Else
+            strSQL = strSQL & fncInList("SIIRE", mstrMakerList, lstParam)
+        End If
+        strSQL = strSQL & fncInList("BUMON", mstrBumonList, lstParam)
+        strSQL = strSQL & " GROUP BY HINBAN ORDER BY HINBAN"
+        Return fncQuery(strSQL, lstParam.ToArray())
     End Function
 
-    ''' <summary>" AND col IN (:p0, :p1 ...)" with one parameter per code of the comma list; "" when the list is empty.</summary>
-    Private Shared Function fncInList(ByVal strCol As String, ByVal strList As String, ByVal params As List(Of OracleParameter)) As String
-        Dim names As New List(Of String)
-        For Each s As String In If(strList, "").Split(","c)
-            If s.Trim() = "" Then Continue For
-            Dim strName As String = "p" & params.Count
-            params.Add(New OracleParameter(strName, CInt(s)))
-            names.Add(":" & strName)
+    ''' <summary>カンマ区切りのコードごとにパラメータを足し " AND 列 IN (:p0, :p1 ...)" を返す。空なら ""</summary>
+    Private Shared Function fncInList(ByVal strCol As String, ByVal strList As String, ByVal lstParam As List(Of OracleParameter)) As String
+        Dim lstName As New List(Of String)
+        Dim strName As String
+
+        For Each strCd As String In If(strList, "").Split(","c)
+            If strCd.Trim() = "" Then Continue For
+            strName = "p" & lstParam.Count
+            lstParam.Add(New OracleParameter(strName, CInt(strCd)))
+            lstName.Add(":" & strName)
         Next
-        If names.Count = 0 Then Return ""
-        Return " AND " & strCol & " IN (" & String.Join(", ", names) & ")"
+        If lstName.Count = 0 Then Return ""
+        Return " AND " & strCol & " IN (" & String.Join(", ", lstName) & ")"
     End Function
 
-    Protected Overrides Function fncPrevious() As IEnumerable(Of String)
-        Return If(mudtBUMON_SET, New gudt品番_SETDef() {}).Take(mintBumon_Max).
-            Where(Function(u) u.blnBSEL AndAlso u.strCd IsNot Nothing).Select(Function(u) u.strCd.Trim())
+    Protected Overrides Function fncPrevious() As List(Of String)
+        Dim lstCd As New List(Of String)
+        Dim intCnt As Integer
+
+        If mudtBUMON_SET Is Nothing Then Return lstCd
+        For intCnt = 0 To Math.Min(mintBumon_Max, mudtBUMON_SET.Length) - 1
+            If mudtBUMON_SET(intCnt).blnBSEL AndAlso mudtBUMON_SET(intCnt).strCd IsNot Nothing Then
+                lstCd.Add(mudtBUMON_SET(intCnt).strCd.Trim())
+            End If
+        Next intCnt
+        Return lstCd
     End Function
 
-    Protected Overrides Sub subStore(ByVal rows As List(Of 選択Row))
-        mudtBUMON_SET = rows.Select(Function(r) New gudt品番_SETDef With {.strCd = r.Code, .strBNM = r.Name, .blnBSEL = r.Ticked}).ToArray()
-        mintBumon_Max = rows.Count
+    Protected Overrides Sub subStore(ByVal lstRow As List(Of 選択Row))
+        Dim udtSET(lstRow.Count - 1) As gudt品番_SETDef
+        Dim intCnt As Integer = 0
+
+        For Each objRow As 選択Row In lstRow
+            udtSET(intCnt).strCd = objRow.strCd
+            udtSET(intCnt).strBNM = objRow.strNM
+            udtSET(intCnt).blnBSEL = objRow.blnSEL
+            intCnt = intCnt + 1
+        Next
+        mudtBUMON_SET = udtSET
+        mintBumon_Max = lstRow.Count
     End Sub
 End Class

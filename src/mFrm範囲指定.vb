@@ -2,16 +2,16 @@
 ''' 範囲指定画面の設定: 見出し、指定できる範囲(初期値の From・To)、ガイダンス。
 ''' </summary>
 Public Class mFrm範囲指定Setting
-    Public ReadOnly Caption As String
-    Public ReadOnly MinValue As Long
-    Public ReadOnly MaxValue As Long
-    Public ReadOnly Guidance As String
+    Public ReadOnly mstr見出し As String
+    Public ReadOnly mlngMin As Long
+    Public ReadOnly mlngMax As Long
+    Public ReadOnly mstrガイダンス As String
 
-    Public Sub New(ByVal strCaption As String, ByVal lngMin As Long, ByVal lngMax As Long, ByVal strGuidance As String)
-        Caption = strCaption.Trim
-        MinValue = lngMin
-        MaxValue = lngMax
-        Guidance = strGuidance.Trim
+    Public Sub New(ByVal str見出し As String, ByVal lngMin As Long, ByVal lngMax As Long, ByVal strガイダンス As String)
+        mstr見出し = str見出し.Trim
+        mlngMin = lngMin
+        mlngMax = lngMax
+        mstrガイダンス = strガイダンス.Trim
     End Sub
 End Class
 
@@ -21,7 +21,7 @@ End Class
 Public Class mFrm範囲指定
     Inherits Form
 
-    Private ReadOnly mSetting As mFrm範囲指定Setting
+    Private ReadOnly mobjSetting As mFrm範囲指定Setting
     Private WithEvents txtFrom As New TextBox
     Private WithEvents txtTo As New TextBox
     Private WithEvents btnOK As New Button
@@ -30,20 +30,27 @@ Public Class mFrm範囲指定
     Public Property FromValue As Long
     Public Property ToValue As Long
 
-    Public Sub New(ByVal setting As mFrm範囲指定Setting, ByVal lngFrom As Long, ByVal lngTo As Long)
-        mSetting = setting
+    Public Sub New(ByVal objSetting As mFrm範囲指定Setting, ByVal lngFrom As Long, ByVal lngTo As Long)
+        Dim lblGuide As New Label
+        Dim lblTo As New Label
+
+        mobjSetting = objSetting
         FromValue = lngFrom
         ToValue = lngTo
 
-        Text = setting.Caption & " 範囲指定"
+        Text = objSetting.mstr見出し & " 範囲指定"
         FormBorderStyle = FormBorderStyle.FixedDialog
         StartPosition = FormStartPosition.CenterParent
         MaximizeBox = False
         MinimizeBox = False
         ClientSize = New Size(330, 110)
 
-        Dim lblGuide As New Label With {.Text = setting.Guidance, .Location = New Point(10, 10), .AutoSize = True}
-        Dim lblTo As New Label With {.Text = "～", .Location = New Point(118, 43), .AutoSize = True}
+        lblGuide.Text = objSetting.mstrガイダンス
+        lblGuide.Location = New Point(10, 10)
+        lblGuide.AutoSize = True
+        lblTo.Text = "～"
+        lblTo.Location = New Point(118, 43)
+        lblTo.AutoSize = True
         txtFrom.SetBounds(10, 40, 100, 22)
         txtTo.SetBounds(140, 40, 100, 22)
         txtFrom.Text = lngFrom.ToString
@@ -63,8 +70,8 @@ Public Class mFrm範囲指定
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         Dim lngFrom, lngTo As Long
         If Not Long.TryParse(txtFrom.Text, lngFrom) OrElse Not Long.TryParse(txtTo.Text, lngTo) _
-            OrElse lngFrom < mSetting.MinValue OrElse lngTo > mSetting.MaxValue OrElse lngFrom > lngTo Then
-            MessageBox.Show(mSetting.Guidance, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            OrElse lngFrom < mobjSetting.mlngMin OrElse lngTo > mobjSetting.mlngMax OrElse lngFrom > lngTo Then
+            MessageBox.Show(mobjSetting.mstrガイダンス, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             txtFrom.Focus()
             Return
         End If

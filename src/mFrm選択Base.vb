@@ -1,11 +1,10 @@
 Imports Oracle.DataAccess.Client
 
 ''' <summary>
-''' The tickable code + name list shared by this program's own selection dialogs (クラス・レポート・品番).
-''' The derived dialog reads the rows, says which codes were ticked before and takes the result;
-''' this form shows them; Space (the list's own key) toggles a tick, Enter = OK, Esc = Cancel.
-''' OK sets mblnOutFlag True and hands every listed row with its tick to subStore; Cancel or the
-''' close box leaves mblnOutFlag False and the members as they were.
+''' 選択画面(クラス・レポート・品番)の共通部: コードと名称の一覧にチェックを付けて選ぶ。
+''' Space でチェック切替、Enter で OK、Esc でキャンセル。
+''' OK: mblnOutFlag = True、全行をチェック付きで subStore に渡す。
+''' キャンセル・閉じる: mblnOutFlag = False、メンバーはそのまま。
 ''' </summary>
 Public MustInherit Class mFrm選択Base
     Inherits Form
@@ -13,39 +12,43 @@ Public MustInherit Class mFrm選択Base
     Public mstr名称 As String
     Public mblnOutFlag As Boolean
 
-    ''' <summary>One listed row: code (as text), name and, after OK, its tick.</summary>
+    ''' <summary>一覧の一行(コード・名称・OK 時のチェック)</summary>
     Protected Class 選択Row
-        Public Code As String
-        Public Name As String
-        Public Ticked As Boolean
+        Public strCd As String
+        Public strNM As String
+        Public blnSEL As Boolean
     End Class
 
     Private ReadOnly lvwList As New ListView
-    Private ReadOnly btnOK As New Button
-    Private ReadOnly btnCancel As New Button
+    Private WithEvents btnOK As New Button
+    Private WithEvents btnCancel As New Button
 
     Protected Sub New()
-        With lvwList
-            .Dock = DockStyle.Fill
-            .View = View.Details
-            .CheckBoxes = True
-            .FullRowSelect = True
-            .GridLines = True
-            .HideSelection = False
-            .HeaderStyle = ColumnHeaderStyle.Nonclickable
-            .Columns.Add("コード", 90)
-            .Columns.Add("名称", 320)
-        End With
+        Dim pnlButton As New FlowLayoutPanel
 
-        Dim pnlButtons As New FlowLayoutPanel With {
-            .Dock = DockStyle.Bottom, .Height = 40, .FlowDirection = FlowDirection.RightToLeft, .Padding = New Padding(4)}
-        subAddButton(pnlButtons, btnCancel, "キャンセル", AddressOf btnCancel_Click)
-        subAddButton(pnlButtons, btnOK, "OK", AddressOf btnOK_Click)
-        subAddButton(pnlButtons, New Button, "全解除", Sub() subTickAll(False))
-        subAddButton(pnlButtons, New Button, "全選択", Sub() subTickAll(True))
+        lvwList.Dock = DockStyle.Fill
+        lvwList.View = View.Details
+        lvwList.CheckBoxes = True
+        lvwList.FullRowSelect = True
+        lvwList.GridLines = True
+        lvwList.HideSelection = False
+        lvwList.HeaderStyle = ColumnHeaderStyle.Nonclickable
+        lvwList.Columns.Add("コード", 90)
+        lvwList.Columns.Add("名称", 320)
+
+        pnlButton.Dock = DockStyle.Bottom
+        pnlButton.Height = 40
+        pnlButton.FlowDirection = FlowDirection.RightToLeft
+        pnlButton.Padding = New Padding(4)
+        btnCancel.Text = "キャンセル"
+        btnCancel.Size = New Size(84, 28)
+        btnOK.Text = "OK"
+        btnOK.Size = New Size(84, 28)
+        pnlButton.Controls.Add(btnCancel)
+        pnlButton.Controls.Add(btnOK)
 
         Controls.Add(lvwList)
-        Controls.Add(pnlButtons)
+        Controls.Add(pnlButton)
         AcceptButton = btnOK
         CancelButton = btnCancel
         ClientSize = New Size(440, 440)
@@ -56,57 +59,67 @@ Public MustInherit Class mFrm選択Base
         ShowInTaskbar = False
     End Sub
 
-    ''' <summary>Reads the rows to list.</summary>
+    ''' <summary>一覧に出す行を読む</summary>
     Protected MustOverride Function fncReadRows() As List(Of 選択Row)
 
-    ''' <summary>Codes ticked before (as text, matched with 選択Row.Code).</summary>
-    Protected MustOverride Function fncPrevious() As IEnumerable(Of String)
+    ''' <summary>前回チェックしたコード(選択Row.strCd と比べる)</summary>
+    Protected MustOverride Function fncPrevious() As List(Of String)
 
-    ''' <summary>Takes every listed row with its tick.</summary>
-    Protected MustOverride Sub subStore(ByVal rows As List(Of 選択Row))
+    ''' <summary>一覧の全行をチェック付きで受け取る</summary>
+    Protected MustOverride Sub subStore(ByVal lstRow As List(Of 選択Row))
 
-    ''' <summary>Runs a query on the program's connection with :KAISYA bound to the company and
-    ''' the given parameters; reads columns CD and NM.</summary>
-    Protected Function fncQuery(ByVal strSQL As String, ByVal ParamArray params() As OracleParameter) As List(Of 選択Row)
-        Dim cmd As New OracleCommand(strSQL, gobjCommDB.mcnnMate)
-        cmd.BindByName = True
-        cmd.Parameters.Add(New OracleParameter("KAISYA", gintIni会社))
-        For Each prm As OracleParameter In params
-            cmd.Parameters.Add(prm)
+    ''' <summary>SQL を実行し CD・NM 列を読む(:KAISYA は会社コード)</summary>
+    Protected Function fncQuery(ByVal strSQL As String, ByVal ParamArray prmParam() As OracleParameter) As List(Of 選択Row)
+        Dim cmdSQL As New OracleCommand(strSQL, gobjCommDB.mcnnMate)
+        Dim drwData As OracleDataReader
+        Dim lstRow As New List(Of 選択Row)
+        Dim objRow As 選択Row
+
+        cmdSQL.BindByName = True
+        cmdSQL.Parameters.Add(New OracleParameter("KAISYA", gintIni会社))
+        For Each objParam As OracleParameter In prmParam
+            cmdSQL.Parameters.Add(objParam)
         Next
 
-        Dim rows As New List(Of 選択Row)
-        Dim rdr As OracleDataReader = cmd.ExecuteReader()
+        drwData = cmdSQL.ExecuteReader()
         Try
-            While rdr.Read()
-                rows.Add(New 選択Row With {
-                    .Code = CStr(rdr.Item("CD")).Trim(),
-                    .Name = If(IsDBNull(rdr.Item("NM")), "", CStr(rdr.Item("NM")).Trim())})
+            While drwData.Read()
+                objRow = New 選択Row
+                objRow.strCd = CStr(drwData.Item("CD")).Trim()
+                If IsDBNull(drwData.Item("NM")) Then
+                    objRow.strNM = ""
+                Else
+                    objRow.strNM = CStr(drwData.Item("NM")).Trim()
+                End If
+                lstRow.Add(objRow)
             End While
         Finally
-            rdr.Close()
+            drwData.Close()
         End Try
-        Return rows
+        Return lstRow
     End Function
 
-    ''' <summary>An end of 0 or below the start means no upper limit.</summary>
+    ''' <summary>終了が 0 以下か開始より小さいときは上限なし</summary>
     Protected Shared Function fncRangeEnd(ByVal intS As Integer, ByVal intE As Integer) As Integer
         Return If(intE <= 0 OrElse intE < intS, Integer.MaxValue, intE)
     End Function
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        Dim lstPrevious As List(Of String)
+        Dim lviItem As ListViewItem
+
         MyBase.OnLoad(e)
         mblnOutFlag = False
         Text = mstr名称
-        Dim prev As New HashSet(Of String)(If(fncPrevious(), Enumerable.Empty(Of String)()))
+        lstPrevious = fncPrevious()
 
         lvwList.BeginUpdate()
         Try
-            For Each r As 選択Row In fncReadRows()
-                Dim itm As New ListViewItem(New String() {r.Code, r.Name})
-                itm.Tag = r
-                itm.Checked = prev.Contains(r.Code)
-                lvwList.Items.Add(itm)
+            For Each objRow As 選択Row In fncReadRows()
+                lviItem = New ListViewItem(New String() {objRow.strCd, objRow.strNM})
+                lviItem.Tag = objRow
+                lviItem.Checked = lstPrevious.Contains(objRow.strCd)
+                lvwList.Items.Add(lviItem)
             Next
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -121,33 +134,22 @@ Public MustInherit Class mFrm選択Base
         lvwList.Select()
     End Sub
 
-    Private Sub subAddButton(ByVal pnl As Control, ByVal btn As Button, ByVal strText As String, ByVal handler As EventHandler)
-        btn.Text = strText
-        btn.Size = New Size(84, 28)
-        AddHandler btn.Click, handler
-        pnl.Controls.Add(btn)
-    End Sub
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+        Dim lstRow As New List(Of 選択Row)
+        Dim objRow As 選択Row
 
-    Private Sub subTickAll(ByVal blnTick As Boolean)
-        For Each itm As ListViewItem In lvwList.Items
-            itm.Checked = blnTick
+        For Each lviItem As ListViewItem In lvwList.Items
+            objRow = DirectCast(lviItem.Tag, 選択Row)
+            objRow.blnSEL = lviItem.Checked
+            lstRow.Add(objRow)
         Next
-    End Sub
-
-    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim rows As New List(Of 選択Row)
-        For Each itm As ListViewItem In lvwList.Items
-            Dim r As 選択Row = DirectCast(itm.Tag, 選択Row)
-            r.Ticked = itm.Checked
-            rows.Add(r)
-        Next
-        subStore(rows)
+        subStore(lstRow)
         mblnOutFlag = True
         DialogResult = DialogResult.OK
         If Not Modal Then Close()
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
         mblnOutFlag = False
         DialogResult = DialogResult.Cancel
         If Not Modal Then Close()
