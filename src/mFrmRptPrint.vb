@@ -24,12 +24,19 @@ Public Class mFrmRptPrint
     End Sub
 
     Private Sub mFrmRptPrint_Load(sender As Object, e As EventArgs) Handles Me.Load
-        mMain = Application.OpenForms.OfType(Of frmH2540MT)().FirstOrDefault()
+        '開いているメイン画面(破棄済みのものは除く)
+        mMain = Nothing
+        For Each frmOpen As Form In Application.OpenForms
+            If TypeOf frmOpen Is frmH2540MT AndAlso Not frmOpen.IsDisposed Then
+                mMain = DirectCast(frmOpen, frmH2540MT)
+                Exit For
+            End If
+        Next
 
         If gintPrintType = 1 Then
             Text = gHeaderTitle & " 明細印刷"
-            Dim area As Rectangle = Screen.FromControl(Me).WorkingArea
-            Size = New Size(Math.Min(1240, area.Width), Math.Min(900, area.Height))
+            Dim rctArea As Rectangle = Screen.FromControl(Me).WorkingArea
+            Size = New Size(Math.Min(1240, rctArea.Width), Math.Min(900, rctArea.Height))
             mViewer.PrinterName = gstrPrinterNm
             Controls.Add(mViewer)
         Else
@@ -45,7 +52,7 @@ Public Class mFrmRptPrint
             mReport = New rptH2540MT()
             mReport.DataSource = gdtbMain
             AddHandler mReport.Detail.Format, AddressOf Detail_Format
-            SetProgress(gdtbMain.Rows.Count, 0)
+            subProgress_Set(gdtbMain.Rows.Count, 0)
             mReport.Run()
             If gintPrintType = 1 Then mViewer.Document = mReport.Document
         Catch ex As Exception
@@ -64,12 +71,12 @@ Public Class mFrmRptPrint
                     Case 2
                         mReport.Document.Print(gstrPrinterNm)
                     Case 3
-                        Dim pdf As New PdfExport()
-                        pdf.Export(mReport.Document, gobjCommDB.mstrCSV_Write_File_Name)
+                        Dim objPdf As New PdfExport()
+                        objPdf.Export(mReport.Document, gobjCommDB.mstrCSV_Write_File_Name)
                 End Select
             Catch ex As Exception
-                Dim what As String = If(gintPrintType = 3, "PDFを出力できませんでした。", "印刷できませんでした。")
-                MessageBox.Show(what & vbCrLf & ex.Message, gHeaderTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Dim strMsg As String = If(gintPrintType = 3, "PDFを出力できませんでした。", "印刷できませんでした。")
+                MessageBox.Show(strMsg & vbCrLf & ex.Message, gHeaderTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
         Close()
@@ -91,13 +98,14 @@ Public Class mFrmRptPrint
     '明細1行を作るたびに進捗バーを進める
     Private Sub Detail_Format(sender As Object, e As EventArgs)
         mintRowsDone += 1
-        SetProgress(gdtbMain.Rows.Count, mintRowsDone)
+        subProgress_Set(gdtbMain.Rows.Count, mintRowsDone)
     End Sub
 
-    Private Sub SetProgress(total As Integer, done As Integer)
+    '進捗バーに件数と済んだ件数を出す
+    Private Sub subProgress_Set(ByVal intTotal As Integer, ByVal intDone As Integer)
         If mMain Is Nothing Then Return
-        mMain.CntFP.mcntFPintPbar(0) = total
-        mMain.CntFP.mcntFPintPbar(1) = done
+        mMain.CntFP.mcntFPintPbar(0) = intTotal
+        mMain.CntFP.mcntFPintPbar(1) = intDone
         mMain.CntFP.cntsubFP_Disp(6)
     End Sub
 

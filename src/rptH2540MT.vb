@@ -13,15 +13,15 @@ Public Class rptH2540MT
     Public ReadOnly PageHeader As New GrapeCity.ActiveReports.SectionReportModel.PageHeader()
     Public ReadOnly Detail As New GrapeCity.ActiveReports.SectionReportModel.Detail()
 
-    Private Const LineH As Single = 0.16F           '1段の高さ
-    Private Const CaptionTop As Single = 0.5F       '見出し4段の上端
+    Private Const msngLineH As Single = 0.16F           '1段の高さ
+    Private Const msngCaptionTop As Single = 0.5F       '見出し4段の上端
 
     '列幅: SEQ, 商品コード/品番/商品名, 導入数/売上数/現在庫/消化率, 週, 売上数, 在庫数, 消化率,
     '      投入日/経過日数/原単価, 当初売単価/売変日/売変単価, 売上金額/粗利益
-    Private Shared ReadOnly ColWidths As Single() = {0.4F, 2.3F, 1.1F, 0.75F, 1.05F, 1.0F, 0.9F, 1.15F, 1.15F, 1.05F}
+    Private Shared ReadOnly msngColWidth As Single() = {0.4F, 2.3F, 1.1F, 0.75F, 1.05F, 1.0F, 0.9F, 1.15F, 1.15F, 1.05F}
 
     '明細4段の列1～9の項目(gdtbMain の列名)。Nothing は空き。JAN_NM は3・4段の2段分。
-    Private Shared ReadOnly DetailFields As String()() = {
+    Private Shared ReadOnly mstrDetailField As String()() = {
         New String() {"JAN", "SIIRE_KOSU", "WEEK0", "WEEK0_URIAGE", "WEEK0_ZAIKO", "WEEK0_SYOKARITU", "TONYUBI", "TOSYO_UKIN", "URIAGE_KINGAKU"},
         New String() {"HINBAN", "URIAGE_KOSU", "WEEK1", "WEEK1_URIAGE", "WEEK1_ZAIKO", "WEEK1_SYOKARITU", "ZAIRYU_NISSU", "BAIHENBI", "ARARIEKI"},
         New String() {"JAN_NM", "ZAIKO_KOSU", "WEEK2", "WEEK2_URIAGE", "WEEK2_ZAIKO", "WEEK2_SYOKARITU", "DKIN", "BAIHEN_UKIN", Nothing},
@@ -39,105 +39,144 @@ Public Class rptH2540MT
         PageSettings.Margins.Top = 0.35F
         PageSettings.Margins.Bottom = 0.35F
 
-        BuildPageHeader()
-        BuildDetail()
+        subPageHeader_Set()
+        subDetail_Set()
         Sections.Add(PageHeader)
         Sections.Add(Detail)
     End Sub
 
-    Private Sub BuildPageHeader()
-        Dim width As Single = ColWidths.Sum()
-        PageHeader.Height = CaptionTop + 4 * LineH + 0.05F
+    'ページヘッダーの作成
+    Private Sub subPageHeader_Set()
+        Dim sngWidth As Single = fncColLeft_Get(msngColWidth.Length)
+        PageHeader.Height = msngCaptionTop + 4 * msngLineH + 0.05F
 
         With PageHeader.Controls
             .Add(New Label With {.Text = gstrPGMID, .Font = mFont, .Location = New PointF(0, 0.05F), .Size = New SizeF(1.5F, 0.2F)})
             .Add(New Label With {.Text = gHeaderTitle, .Font = mTitleFont, .Alignment = TextAlignment.Center,
-                                 .Location = New PointF(2.5F, 0), .Size = New SizeF(width - 5.0F, 0.35F)})
+                                 .Location = New PointF(2.5F, 0), .Size = New SizeF(sngWidth - 5.0F, 0.35F)})
             .Add(New ReportInfo With {.FormatString = "作成日 {RunDateTime:yyyy/MM/dd HH:mm}", .Font = mFont, .Alignment = TextAlignment.Right,
-                                      .Location = New PointF(width - 2.5F, 0.05F), .Size = New SizeF(2.5F, 0.16F)})
+                                      .Location = New PointF(sngWidth - 2.5F, 0.05F), .Size = New SizeF(2.5F, 0.16F)})
             .Add(New ReportInfo With {.FormatString = "{PageNumber} / {PageCount} 頁", .Font = mFont, .Alignment = TextAlignment.Right,
-                                      .Location = New PointF(width - 2.5F, 0.21F), .Size = New SizeF(2.5F, 0.16F)})
+                                      .Location = New PointF(sngWidth - 2.5F, 0.21F), .Size = New SizeF(2.5F, 0.16F)})
         End With
 
         '見出し: 帳票ヘッダーA～Dの項目1～9を4段×列1～9に。D段の先頭がC段と同じ(商品名)ならC段を2段分に。
-        Dim captions As String()() = Enumerable.Range(1, 4).Select(Function(r) CaptionNames(r)).ToArray()
-        Dim nameSpans2 As Boolean = captions(3)(0) = "" OrElse captions(3)(0) = captions(2)(0)
-        PageHeader.Controls.Add(Caption("", 0, 0, 4))
-        For line As Integer = 0 To 3
-            For col As Integer = 1 To 9
-                If col = 1 AndAlso line = 3 AndAlso nameSpans2 Then Continue For
-                Dim lines As Integer = If(col = 1 AndAlso line = 2 AndAlso nameSpans2, 2, 1)
-                PageHeader.Controls.Add(Caption(captions(line)(col - 1), col, line, lines))
+        Dim strCaption(3)() As String
+        Dim intRow As Integer
+        For intRow = 1 To 4
+            strCaption(intRow - 1) = fncHeaderNm_Get(intRow)
+        Next
+
+        Dim blnNameSpans2 As Boolean = strCaption(3)(0) = "" OrElse strCaption(3)(0) = strCaption(2)(0)
+        Dim intLine As Integer
+        Dim intCol As Integer
+        Dim intLines As Integer
+
+        PageHeader.Controls.Add(fncCaption_Make("", 0, 0, 4))
+        For intLine = 0 To 3
+            For intCol = 1 To 9
+                If intCol = 1 AndAlso intLine = 3 AndAlso blnNameSpans2 Then Continue For
+                intLines = If(intCol = 1 AndAlso intLine = 2 AndAlso blnNameSpans2, 2, 1)
+                PageHeader.Controls.Add(fncCaption_Make(strCaption(intLine)(intCol - 1), intCol, intLine, intLines))
             Next
         Next
     End Sub
 
-    Private Sub BuildDetail()
-        Detail.Height = 4 * LineH + 0.04F
+    '明細の作成
+    Private Sub subDetail_Set()
+        Dim intLine As Integer
+        Dim intCol As Integer
+        Dim strField As String
+        Dim sngY As Single
 
-        Detail.Controls.Add(Field("SEQ", 0, 0, 1))
-        For line As Integer = 0 To 3
-            For col As Integer = 1 To 9
-                Dim name As String = DetailFields(line)(col - 1)
-                If name IsNot Nothing Then Detail.Controls.Add(Field(name, col, line, If(name = "JAN_NM", 2, 1)))
+        Detail.Height = 4 * msngLineH + 0.04F
+
+        Detail.Controls.Add(fncField_Make("SEQ", 0, 0, 1))
+        For intLine = 0 To 3
+            For intCol = 1 To 9
+                strField = mstrDetailField(intLine)(intCol - 1)
+                If strField IsNot Nothing Then Detail.Controls.Add(fncField_Make(strField, intCol, intLine, If(strField = "JAN_NM", 2, 1)))
             Next
         Next
-        Dim y As Single = 4 * LineH + 0.02F
-        Detail.Controls.Add(New Line With {.X1 = 0, .Y1 = y, .X2 = ColWidths.Sum(), .Y2 = y, .LineColor = Color.Gray})
+        sngY = 4 * msngLineH + 0.02F
+        Detail.Controls.Add(New Line With {.X1 = 0, .Y1 = sngY, .X2 = fncColLeft_Get(msngColWidth.Length), .Y2 = sngY, .LineColor = Color.Gray})
     End Sub
 
-    ''' <summary>帳票ヘッダー項目の1～9(前後の空白を除く)。row は 1(A)～4(D)。</summary>
-    Private Shared Function CaptionNames(row As Integer) As String()
-        With gudt帳票ヘッダー項目Data(row)
-            Return New String() {.mstrHeaderNm1, .mstrHeaderNm2, .mstrHeaderNm3, .mstrHeaderNm4, .mstrHeaderNm5,
-                                 .mstrHeaderNm6, .mstrHeaderNm7, .mstrHeaderNm8, .mstrHeaderNm9}.Select(Function(s) If(s, "").Trim()).ToArray()
+    ''' <summary>帳票ヘッダー項目の1～9(前後の空白を除く)。intRow は 1(A)～4(D)。</summary>
+    Private Shared Function fncHeaderNm_Get(ByVal intRow As Integer) As String()
+        Dim strNm As String()
+        Dim intI As Integer
+
+        With gudt帳票ヘッダー項目Data(intRow)
+            strNm = New String() {.mstrHeaderNm1, .mstrHeaderNm2, .mstrHeaderNm3, .mstrHeaderNm4, .mstrHeaderNm5,
+                                  .mstrHeaderNm6, .mstrHeaderNm7, .mstrHeaderNm8, .mstrHeaderNm9}
         End With
+        For intI = 0 To strNm.Length - 1
+            strNm(intI) = If(strNm(intI), "").Trim()
+        Next
+        Return strNm
     End Function
 
-    Private Function Caption(text As String, col As Integer, line As Integer, lines As Integer) As Label
-        Dim c As Label = Place(Of Label)(col, CaptionTop + line * LineH, lines)
-        c.Text = text
-        c.Alignment = TextAlignment.Center
-        c.BackColor = Color.Gainsboro
-        c.Border.LeftStyle = BorderLineStyle.Solid
-        c.Border.TopStyle = BorderLineStyle.Solid
-        c.Border.RightStyle = BorderLineStyle.Solid
-        c.Border.BottomStyle = BorderLineStyle.Solid
-        Return c
+    ''' <summary>列 intCol の左端(それより左の列幅の合計)。</summary>
+    Private Shared Function fncColLeft_Get(ByVal intCol As Integer) As Single
+        Dim dblLeft As Double = 0
+        Dim intI As Integer
+
+        For intI = 0 To intCol - 1
+            dblLeft += msngColWidth(intI)
+        Next
+        Return CSng(dblLeft)
     End Function
 
-    Private Function Field(name As String, col As Integer, line As Integer, lines As Integer) As TextBox
-        Dim c As TextBox = Place(Of TextBox)(col, line * LineH, lines)
-        c.DataField = name
+    ''' <summary>見出し1つ(枠付き・灰色・中央寄せ)。</summary>
+    Private Function fncCaption_Make(ByVal strText As String, ByVal intCol As Integer, ByVal intLine As Integer, ByVal intLines As Integer) As Label
+        Dim lblCaption As New Label()
+
+        subControl_Place(lblCaption, intCol, msngCaptionTop + intLine * msngLineH, intLines)
+        lblCaption.Text = strText
+        lblCaption.Alignment = TextAlignment.Center
+        lblCaption.BackColor = Color.Gainsboro
+        lblCaption.Border.LeftStyle = BorderLineStyle.Solid
+        lblCaption.Border.TopStyle = BorderLineStyle.Solid
+        lblCaption.Border.RightStyle = BorderLineStyle.Solid
+        lblCaption.Border.BottomStyle = BorderLineStyle.Solid
+        Return lblCaption
+    End Function
+
+    ''' <summary>明細の項目1つ。書式と寄せは項目名で決める。</summary>
+    Private Function fncField_Make(ByVal strField As String, ByVal intCol As Integer, ByVal intLine As Integer, ByVal intLines As Integer) As TextBox
+        Dim txtField As New TextBox()
+
+        subControl_Place(txtField, intCol, intLine * msngLineH, intLines)
+        txtField.DataField = strField
         Select Case True
-            Case name = "JAN"
-                c.OutputFormat = "0"
-            Case name = "HINBAN", name = "JAN_NM"
-            Case name Like "WEEK#", name = "SEQ"
-                c.Alignment = TextAlignment.Center
-            Case name.EndsWith("SYOKARITU")
-                c.OutputFormat = "#,##0.0'%'"
-                c.Alignment = TextAlignment.Right
-            Case name = "TONYUBI", name = "BAIHENBI"
-                c.OutputFormat = "yyyy/MM/dd"
-                c.Alignment = TextAlignment.Center
-            Case name = "DKIN"
-                c.OutputFormat = "#,##0.00"
-                c.Alignment = TextAlignment.Right
+            Case strField = "JAN"
+                txtField.OutputFormat = "0"
+            Case strField = "HINBAN", strField = "JAN_NM"
+            Case strField Like "WEEK#", strField = "SEQ"
+                txtField.Alignment = TextAlignment.Center
+            Case strField.EndsWith("SYOKARITU")
+                txtField.OutputFormat = "#,##0.0'%'"
+                txtField.Alignment = TextAlignment.Right
+            Case strField = "TONYUBI", strField = "BAIHENBI"
+                txtField.OutputFormat = "yyyy/MM/dd"
+                txtField.Alignment = TextAlignment.Center
+            Case strField = "DKIN"
+                txtField.OutputFormat = "#,##0.00"
+                txtField.Alignment = TextAlignment.Right
             Case Else
-                c.OutputFormat = "#,##0"
-                c.Alignment = TextAlignment.Right
+                txtField.OutputFormat = "#,##0"
+                txtField.Alignment = TextAlignment.Right
         End Select
-        Return c
+        Return txtField
     End Function
 
-    Private Function Place(Of T As {TextControl, New})(col As Integer, top As Single, lines As Integer) As T
-        Dim c As New T()
-        c.Font = mFont
-        c.VerticalAlignment = VerticalTextAlignment.Middle
-        c.Location = New PointF(ColWidths.Take(col).Sum(), top)
-        c.Size = New SizeF(ColWidths(col), lines * LineH)
-        Return c
-    End Function
+    ''' <summary>列 intCol・上端 sngTop に intLines 段分の大きさで置く。</summary>
+    Private Sub subControl_Place(ByVal objCtl As TextControl, ByVal intCol As Integer, ByVal sngTop As Single, ByVal intLines As Integer)
+        objCtl.Font = mFont
+        objCtl.VerticalAlignment = VerticalTextAlignment.Middle
+        objCtl.Location = New PointF(fncColLeft_Get(intCol), sngTop)
+        objCtl.Size = New SizeF(msngColWidth(intCol), intLines * msngLineH)
+    End Sub
 
 End Class
