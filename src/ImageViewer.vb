@@ -18,7 +18,8 @@ Public Class ImageViewer
     End Sub
 
     Private Sub ImageViewer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        picImage.Image = Image
+        '元の画像と同じ大きさの枠では Mono が共有の画像を描かないため、複製を表示する
+        picImage.Image = New Bitmap(Image)
         Dim rctArea As Rectangle = Screen.FromControl(Me).WorkingArea
         ClientSize = New Size(Math.Min(Image.Width, rctArea.Width - 40), Math.Min(Image.Height, rctArea.Height - 60))
     End Sub

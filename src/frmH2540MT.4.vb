@@ -114,10 +114,9 @@ Partial Public Class frmH2540MT
 
         '明細部の ORDER から並べる
         For Each hcCl In mrsMEISAI.ColumnHeaders(0).Cells
-            ' Only header cells that have a SortCellName are added, with no order yet, so the first
-            ' click on a header sorts ascending.
+            ' Only header cells that have a SortCellName are added, each with ascending order.
             If hcCl IsNot Nothing AndAlso Not String.IsNullOrEmpty(hcCl.SortCellName) Then
-                mMEISAI_Order.Add(hcCl.SortCellName, "")
+                mMEISAI_Order.Add(hcCl.SortCellName, "ASC")
             End If
         Next hcCl
 
@@ -798,7 +797,7 @@ Partial Public Class frmH2540MT
 
 
         ' The combo is widened by the name label's width while the list is open. The close
-        ' handlers subtract that width again.
+        ' handler subtracts that width again.
         cboTanto.Width = cboTanto.Width + lblTantoNM.Width
 
     End Sub
@@ -816,7 +815,6 @@ Partial Public Class frmH2540MT
         txtTanto.Text = gdtbTANTO.Rows(cboTanto.SelectedIndex)("CD").ToString
         lblTantoNM.Text = gdtbTANTO.Rows(cboTanto.SelectedIndex)("NM").ToString
 
-        cboTanto.Width = cboTanto.Width - lblTantoNM.Width
         btn選択_メーカー.Focus()
 
     End Sub

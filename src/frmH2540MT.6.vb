@@ -343,7 +343,10 @@ Partial Public Class frmH2540MT
                 .CommandType = CommandType.Text
                 .CommandText = str検索条件1
                 .Connection = gobjCommDB.mcnnMate
-                .BindByName = True : For Each objParam As OracleParameter In mlstSQLParam : .Parameters.Add(objParam) : Next
+                .BindByName = True
+                For Each objParam As OracleParameter In mlstSQLParam
+                    .Parameters.Add(objParam)
+                Next
             End With
             'データリーダー
             drwData = cmdSQL.ExecuteReader

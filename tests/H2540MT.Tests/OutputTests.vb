@@ -46,9 +46,9 @@ Public Class OutputTests
         Assert.Equal(4, lines.Length)
         Assert.Equal("ファーストセラー(H2540MT)", lines(0))
         Assert.StartsWith("商品コード,品番,商品名 カラー サイズ,導入数,売上数,現在庫,消化率,週,", lines(1))
-        Assert.StartsWith("4900000000011,AB-1,シャツ  ,10,4,6,40.0%,当週,4,6,40.0%,", lines(2))
-        Assert.StartsWith("4900000000028,CD-2,", lines(3))
-        Assert.EndsWith(",20,10,1,1,7,1,1", lines(2))
+        Assert.StartsWith("4900000000028,CD-2,", lines(2))
+        Assert.StartsWith("4900000000011,AB-1,シャツ  ,10,4,6,40.0%,当週,4,6,40.0%,", lines(3))
+        Assert.EndsWith(",20,10,1,1,7,1,1", lines(3))
         Assert.Equal(gstrIniCSV_WRITE_PATHLast, Path.GetDirectoryName(csv))
     End Sub
 

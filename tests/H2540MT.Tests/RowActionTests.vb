@@ -14,10 +14,12 @@ Public Class RowActionTests
     <Fact>
     Public Sub CurrentRowShowsItsPicture_ClickOpensTheViewer()
         Directory.CreateDirectory(Path.Combine(AppDir, "images", "10"))
-        Using picture As New Bitmap(40, 30)
+        Using picture As New Bitmap(300, 200), paint = Graphics.FromImage(picture)
+            paint.Clear(Color.Red)
             picture.Save(Path.Combine(AppDir, "images", "10", "AB-1.jpg"), Imaging.ImageFormat.Jpeg)
         End Using
         Dim shown As Size
+        Dim drawn As Color
         OnUi(Sub()
                  StartAndSearch()
                  Dim box = Ctl(Of PictureBox)("PictureBox1")
@@ -25,14 +27,21 @@ Public Class RowActionTests
                      If box.Image IsNot Nothing Then Exit For
                      Pump()
                  Next
-                 Assert.Equal(New Size(40, 30), box.Image.Size)
+                 Assert.Equal(New Size(300, 200), box.Image.Size)
                  Answer(Of ImageViewer)(Sub(d)
                                             shown = d.Image.Size
+                                            Pump()
+                                            Dim viewBox = Find(Of PictureBox)(d)
+                                            Using shot As New Bitmap(1, 1), screen = Graphics.FromImage(shot)
+                                                screen.CopyFromScreen(viewBox.PointToScreen(New Point(viewBox.Width \ 2, viewBox.Height \ 2)), Point.Empty, shot.Size)
+                                                drawn = shot.GetPixel(0, 0)
+                                            End Using
                                             d.Close()
                                         End Sub)
                  GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
              End Sub)
-        Assert.Equal(New Size(40, 30), shown)
+        Assert.Equal(New Size(300, 200), shown)
+        Assert.True(drawn.R > 200 AndAlso drawn.G < 60, "the viewer shows " & drawn.ToString)
     End Sub
 
     <Fact>

@@ -78,9 +78,7 @@ Public Class ScreenTests
     Public Sub F3_ResetsConditionsAndEmptiesGrid_F13_ClearsConditionsOnly()
         AddProduct()
         OnUi(Sub()
-                 StartScreen()
-                 Type("txt指定日", "2026/12/10")
-                 Press(12)
+                 StartAndSearch()
                  Assert.Equal(1, Grid.RowCount)
                  Type("txtTanto", "7")
                  Ctl(Of RadioButton)("rbn_投入日").Checked = True
@@ -127,7 +125,7 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
-    Public Sub Keys_FKeysShiftPageAndDownMoveOn()
+    Public Sub Keys_ShiftShowsSecondPage_UpDownMoveOn()
         OnUi(Sub()
                  StartScreen()
                  KeyDown(Keys.ShiftKey)
@@ -141,10 +139,6 @@ Public Class ScreenTests
                  KeyDown(Keys.Up)
                  Pump()
                  Assert.Same(Ctl(Of TextBox)("txt指定日"), Form.ActiveControl)
-
-                 Type("txt指定日", "2026/12/10")
-                 KeyDown(Keys.F3)
-                 Assert.Equal(Format(Today, "yyyy/MM/dd"), Ctl(Of TextBox)("txt指定日").Text)
              End Sub)
     End Sub
 End Class

@@ -28,11 +28,7 @@ Public Class SearchTests
     <Fact>
     Public Sub F12_AsOfDate_PerProductCode_GivesWeeklyFigures()
         AddSales()
-        OnUi(Sub()
-                 StartScreen()
-                 Type("txt指定日", "2026/12/10")
-                 Press(12)
-             End Sub)
+        OnUi(Sub() StartAndSearch())
         Assert.Equal(1, gdtbMain.Rows.Count)
         Dim r = Row(0)
         Assert.Equal(4900000000011L, r("JAN"))
@@ -161,18 +157,35 @@ Public Class SearchTests
     End Sub
 
     <Fact>
-    Public Sub HeaderClick_SortsAscendingThenDescending()
+    Public Sub BuyerList_TwoPicksInARow_FillCodeAndName_AndKeepTheComboWidth()
+        Sql("INSERT INTO TANTO VALUES (1, 7, '山田'), (1, 8, '佐藤')")
+        OnUi(Sub()
+                 StartScreen()
+                 Dim combo = Ctl(Of ComboBox)("cboTanto")
+                 Dim width = combo.Width
+                 Dim raise = Sub(handler As String) GetType(ComboBox).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(combo, {EventArgs.Empty})
+                 For Each pick In {New String() {"8", "佐藤"}, New String() {"7", "山田"}}
+                     raise("OnDropDown")
+                     combo.SelectedIndex = CInt(pick(0)) - 7
+                     raise("OnSelectionChangeCommitted")
+                     raise("OnDropDownClosed")
+                     Assert.Equal(pick, {Ctl(Of TextBox)("txtTanto").Text, Ctl(Of Label)("lblTantoNM").Text})
+                     Assert.Equal(width, combo.Width)
+                 Next
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HeaderClick_SortsDescendingThenAscending()
         AddSales()
         AddProduct(4900000000028, "CD-2")
         Sql("INSERT INTO URIAGE_J VALUES (1, 1, 4900000000028, 20261209, 1, 500, 1000)")
         OnUi(Sub()
-                 StartScreen()
-                 Type("txt指定日", "2026/12/10")
-                 Press(12)
-                 ClickHeader("URIAGE_KOSU")
-                 Assert.Equal({"CD-2", "AB-1"}, HinbanOrder())
+                 StartAndSearch()
                  ClickHeader("URIAGE_KOSU")
                  Assert.Equal({"AB-1", "CD-2"}, HinbanOrder())
+                 ClickHeader("URIAGE_KOSU")
+                 Assert.Equal({"CD-2", "AB-1"}, HinbanOrder())
                  Assert.Equal(Color.Peru, HeaderCell("URIAGE_KOSU").Style.BackColor)
              End Sub)
     End Sub
