@@ -114,7 +114,12 @@ Partial Public Class frmH2540MT
     End Function
 
     Private Sub subSQLParam(ByVal strName As String, ByVal objValue As Object)
-        mlstSQLParam.RemoveAll(Function(p) p.ParameterName = strName)
+        For Each objParam As OracleParameter In mlstSQLParam
+            If objParam.ParameterName = strName Then
+                mlstSQLParam.Remove(objParam)
+                Exit For
+            End If
+        Next
         mlstSQLParam.Add(New OracleParameter(strName, objValue))
     End Sub
 #End Region

@@ -227,32 +227,44 @@ Partial Public Class frmH2540MT
 #End Region
 
 #Region "カレンダー・売価変更"
+    Private WithEvents mfrmCalendar As Form
+    Private WithEvents mcalMonth As MonthCalendar
+
     ''' <summary>
     ''' 月カレンダーを開き、選んだ日付を yyyy/MM/dd で項目に入れる。
     ''' </summary>
     Private Sub subShowCalendar(ByVal objText As Object)
         Dim txtDate As TextBox = CType(objText, TextBox)
         Dim dtmDate As Date
-        Using frmCal As New Form, calMonth As New MonthCalendar
-            frmCal.Text = "カレンダー"
-            frmCal.FormBorderStyle = FormBorderStyle.FixedToolWindow
-            frmCal.StartPosition = FormStartPosition.CenterParent
-            frmCal.KeyPreview = True
-            calMonth.MaxSelectionCount = 1
-            If Date.TryParse(txtDate.Text, dtmDate) Then
-                calMonth.SetDate(dtmDate)
-            End If
-            AddHandler calMonth.DateSelected, Sub() frmCal.DialogResult = DialogResult.OK
-            AddHandler frmCal.KeyDown, Sub(sender As Object, e As KeyEventArgs)
-                                           If e.KeyCode = Keys.Enter Then frmCal.DialogResult = DialogResult.OK
-                                           If e.KeyCode = Keys.Escape Then frmCal.DialogResult = DialogResult.Cancel
-                                       End Sub
-            frmCal.Controls.Add(calMonth)
-            frmCal.ClientSize = calMonth.Size
-            If frmCal.ShowDialog(Me) = DialogResult.OK Then
-                txtDate.Text = Format(calMonth.SelectionStart, "yyyy/MM/dd")
-            End If
-        End Using
+        mfrmCalendar = New Form
+        mcalMonth = New MonthCalendar
+        mfrmCalendar.Text = "カレンダー"
+        mfrmCalendar.FormBorderStyle = FormBorderStyle.FixedToolWindow
+        mfrmCalendar.StartPosition = FormStartPosition.CenterParent
+        mfrmCalendar.KeyPreview = True
+        mcalMonth.MaxSelectionCount = 1
+        If Date.TryParse(txtDate.Text, dtmDate) Then
+            mcalMonth.SetDate(dtmDate)
+        End If
+        mfrmCalendar.Controls.Add(mcalMonth)
+        mfrmCalendar.ClientSize = mcalMonth.Size
+        If mfrmCalendar.ShowDialog(Me) = DialogResult.OK Then
+            txtDate.Text = Format(mcalMonth.SelectionStart, "yyyy/MM/dd")
+        End If
+        mfrmCalendar.Dispose()
+    End Sub
+
+    '日付をクリックするか Enter で決定、Esc で取消
+    Private Sub mcalMonth_DateSelected(ByVal sender As Object, ByVal e As DateRangeEventArgs) Handles mcalMonth.DateSelected
+        mfrmCalendar.DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub mfrmCalendar_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles mfrmCalendar.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            mfrmCalendar.DialogResult = DialogResult.OK
+        ElseIf e.KeyCode = Keys.Escape Then
+            mfrmCalendar.DialogResult = DialogResult.Cancel
+        End If
     End Sub
 
     Private Sub SetEnabledState(ByVal blnEnabled As Boolean)
