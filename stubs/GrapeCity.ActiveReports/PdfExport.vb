@@ -115,10 +115,9 @@ Namespace GrapeCity.ActiveReports.Export.Pdf.Section
                                         TextLayer(document.PageItems(p), size.Height * 72)
                 pdf.WriteStream(id + 1, "/Filter /FlateDecode", PdfWriter.Deflate(Encoding.ASCII.GetBytes(content)))
                 Dim img As Image = document.Pages(p)
-                Dim grey As Boolean = img.PixelFormat = PixelFormat.Format8bppIndexed    ' the document's greyscale pages
                 pdf.WriteStream(id + 2, "/Type /XObject /Subtype /Image /Width " & img.Width & " /Height " & img.Height &
-                                        " /ColorSpace " & If(grey, "/DeviceGray", "/DeviceRGB") & " /BitsPerComponent 8 /Filter /FlateDecode",
-                                PdfWriter.Deflate(PixelBytes(img, grey)))
+                                        " /ColorSpace /DeviceRGB /BitsPerComponent 8 /Filter /FlateDecode",
+                                PdfWriter.Deflate(PixelBytes(img)))
             Next
             pdf.Finish(1, 4)
         End Sub
@@ -175,35 +174,26 @@ Namespace GrapeCity.ActiveReports.Export.Pdf.Section
             Return v.ToString("0.##", CultureInfo.InvariantCulture)
         End Function
 
-        ''' <summary>The image's pixels as top-to-bottom rows of grey bytes (8-bit greyscale pages) or of R, G, B bytes.</summary>
-        Private Shared Function PixelBytes(img As Image, grey As Boolean) As Byte()
+        ''' <summary>The image's pixels as top-to-bottom rows of R, G, B bytes.</summary>
+        Private Shared Function PixelBytes(img As Image) As Byte()
             Dim width As Integer = img.Width, height As Integer = img.Height
-            Dim format As PixelFormat = If(grey, PixelFormat.Format8bppIndexed, PixelFormat.Format24bppRgb)
-            Dim bpp As Integer = If(grey, 1, 3)
-            Dim source As Bitmap = If(grey, DirectCast(img, Bitmap), New Bitmap(width, height, format))
-            Try
-                If Not grey Then
-                    Using g As Graphics = Graphics.FromImage(source)
-                        g.DrawImage(img, New Rectangle(0, 0, width, height))
-                    End Using
-                End If
-                Dim data As BitmapData = source.LockBits(New Rectangle(0, 0, width, height), ImageLockMode.ReadOnly, format)
-                Dim result(width * height * bpp - 1) As Byte
+            Using source As New Bitmap(width, height, PixelFormat.Format24bppRgb)
+                Using g As Graphics = Graphics.FromImage(source)
+                    g.DrawImage(img, New Rectangle(0, 0, width, height))
+                End Using
+                Dim data As BitmapData = source.LockBits(New Rectangle(0, 0, width, height), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
+                Dim result(width * height * 3 - 1) As Byte
                 For y As Integer = 0 To height - 1
-                    Runtime.InteropServices.Marshal.Copy(data.Scan0 + y * data.Stride, result, y * width * bpp, width * bpp)
+                    Runtime.InteropServices.Marshal.Copy(data.Scan0 + y * data.Stride, result, y * width * 3, width * 3)
                 Next
                 source.UnlockBits(data)
-                If Not grey Then
-                    For i As Integer = 0 To result.Length - 1 Step 3    ' BGR to RGB
-                        Dim b As Byte = result(i)
-                        result(i) = result(i + 2)
-                        result(i + 2) = b
-                    Next
-                End If
+                For i As Integer = 0 To result.Length - 1 Step 3    ' BGR to RGB
+                    Dim b As Byte = result(i)
+                    result(i) = result(i + 2)
+                    result(i + 2) = b
+                Next
                 Return result
-            Finally
-                If Not grey Then source.Dispose()
-            End Try
+            End Using
         End Function
 
     End Class
