@@ -815,8 +815,6 @@ Partial Public Class frmH2540MT
         txtTanto.Text = gdtbTANTO.Rows(cboTanto.SelectedIndex)("CD").ToString
         lblTantoNM.Text = gdtbTANTO.Rows(cboTanto.SelectedIndex)("NM").ToString
 
-        btn選択_メーカー.Focus()
-
     End Sub
 
     Private Sub lbl指定日_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl指定日.Click
