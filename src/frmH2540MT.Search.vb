@@ -164,16 +164,17 @@ Partial Public Class frmH2540MT
         Return fncSQL_週集計(fncSQL_明細("SIIRE_J", ""), "SIR", False)
     End Function
 
+    '投入日基準も同じ集計(基準の違いは fncSQL_明細・fncSQL_週条件 が gudt検索条件 で分ける)
     Private Function fncSQL_URIAGE_投入日基準() As String
-        Return fncSQL_週集計(fncSQL_明細("URIAGE_J", ""), "URI", True)
+        Return fncSQL_URIAGE_指定日基準()
     End Function
 
     Private Function fncSQL_ZAIKO_投入日基準() As String
-        Return fncSQL_週集計(fncSQL_明細("SIIRE_J", "") & " UNION ALL " & fncSQL_明細("URIAGE_J", "-"), "ZAI", False)
+        Return fncSQL_ZAIKO_指定日基準()
     End Function
 
     Private Function fncSQL_SIIRE_投入日基準() As String
-        Return fncSQL_週集計(fncSQL_明細("SIIRE_J", ""), "SIR", False)
+        Return fncSQL_SIIRE_指定日基準()
     End Function
 
     ''' <summary>売変: 店舗・JAN ごとの最終売変日</summary>
