@@ -34,38 +34,16 @@ Namespace GrapeCity.ActiveReports.Document.Section
     End Class
 
     ''' <summary>
-    ''' Paper and layout of a report. PaperWidth/PaperHeight are the portrait size in inches, set from
-    ''' PaperKind (A4, the one paper the program uses). Orientation Landscape turns the page sideways.
+    ''' Paper and layout of a report. PaperWidth/PaperHeight are the portrait size in inches of
+    ''' A4, the one paper the program uses. Orientation Landscape turns the page sideways.
     ''' </summary>
     Public Class PageSettings
-        Private mPaperKind As PaperKind = PaperKind.A4
-        Private mPaperWidth As Single = 8.27F
-        Private mPaperHeight As Single = 11.69F
+        Private Const PaperWidth As Single = 8.27F
+        Private Const PaperHeight As Single = 11.69F
 
+        Public Property PaperKind As PaperKind = PaperKind.A4
         Public Property Orientation As PageOrientation = PageOrientation.Portrait
         Public ReadOnly Property Margins As New Margins()
-
-        Public ReadOnly Property PaperWidth As Single
-            Get
-                Return mPaperWidth
-            End Get
-        End Property
-
-        Public ReadOnly Property PaperHeight As Single
-            Get
-                Return mPaperHeight
-            End Get
-        End Property
-
-        Public Property PaperKind As PaperKind
-            Get
-                Return mPaperKind
-            End Get
-            Set(value As PaperKind)
-                mPaperKind = value
-                If value = PaperKind.A4 Then SetPaper(8.27F, 11.69F)
-            End Set
-        End Property
 
         ''' <summary>The page as laid out and printed, in inches (width and height swapped for landscape).</summary>
         Public ReadOnly Property PageSize As SizeF
@@ -75,17 +53,10 @@ Namespace GrapeCity.ActiveReports.Document.Section
             End Get
         End Property
 
-        Private Sub SetPaper(width As Single, height As Single)
-            mPaperWidth = width
-            mPaperHeight = height
-        End Sub
-
         Friend Function Clone() As PageSettings
             Dim c As New PageSettings()
-            c.mPaperKind = mPaperKind
+            c.PaperKind = PaperKind
             c.Orientation = Orientation
-            c.mPaperWidth = mPaperWidth
-            c.mPaperHeight = mPaperHeight
             c.Margins.Left = Margins.Left
             c.Margins.Right = Margins.Right
             c.Margins.Top = Margins.Top

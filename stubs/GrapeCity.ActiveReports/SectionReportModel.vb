@@ -72,24 +72,13 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
     Public MustInherit Class TextControl
         Inherits ARControl
 
-        Private Shared ReadOnly DefaultFont As New Font(FontFamily.GenericSansSerif, 9.0F)
-        Private mFont As Font
-
         Public Property Text As String = ""
         Public Property ForeColor As Color = Color.Black
         Public Property BackColor As Color = Color.Transparent
         Public Property Alignment As TextAlignment = TextAlignment.Left
         Public Property VerticalAlignment As VerticalTextAlignment = VerticalTextAlignment.Top
         Public ReadOnly Property Border As New Border()
-
         Public Property Font As Font
-            Get
-                Return If(mFont, DefaultFont)
-            End Get
-            Set(value As Font)
-                mFont = value
-            End Set
-        End Property
 
         Friend Overrides Function ToItem(left As Single, top As Single) As PageItem
             Return New PageItem With {
@@ -111,22 +100,12 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
     Public Class TextBox
         Inherits TextControl
 
-        Private mValue As Object
-
         Public Property DataField As String = ""
         Public Property OutputFormat As String = ""
 
-        ''' <summary>The DataField value of the row last bound (Nothing when the row lacks the column).</summary>
-        Public ReadOnly Property Value As Object
-            Get
-                Return mValue
-            End Get
-        End Property
-
         Friend Overrides Sub Bind(row As DataRow)
             If String.IsNullOrEmpty(DataField) Then Return
-            mValue = If(row IsNot Nothing AndAlso row.Table.Columns.Contains(DataField), row(DataField), Nothing)
-            Text = FormatValue(mValue)
+            Text = FormatValue(If(row IsNot Nothing AndAlso row.Table.Columns.Contains(DataField), row(DataField), Nothing))
         End Sub
 
         Private Function FormatValue(v As Object) As String

@@ -71,14 +71,10 @@ Namespace GrapeCity.Win.MultiRow
         Public Property ShowDropDownButton As CellButtonVisibility
         Public Property ShowSpinButtonInEditState As Boolean = True
 
+        ' Dates as yyyy/MM/dd: the program's date cells all use the Short format.
         Protected Friend Overrides Function FormatValue(value As Object) As String
             If Not TypeOf value Is Date Then Return MyBase.FormatValue(value)
-            Dim d = DirectCast(value, Date)
-            Select Case Format
-                Case DateTimePickerFormat.Long : Return d.ToLongDateString()
-                Case DateTimePickerFormat.Time : Return d.ToLongTimeString()
-                Case Else : Return d.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)
-            End Select
+            Return DirectCast(value, Date).ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)
         End Function
     End Class
 

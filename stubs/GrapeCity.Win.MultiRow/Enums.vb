@@ -10,9 +10,6 @@ Namespace GrapeCity.Win.MultiRow
         MiddleLeft
         MiddleCenter
         MiddleRight
-        BottomLeft
-        BottomCenter
-        BottomRight
     End Enum
 
     Public Enum MultiRowTriState
@@ -43,20 +40,12 @@ Namespace GrapeCity.Win.MultiRow
     Public Enum LineStyle
         None
         Thin
-        Medium
-        Thick
         Hair
-        Dotted
-        Dashed
         [Double]
     End Enum
 
     Public Enum HoverDirection
         None
-        Top
-        Bottom
-        Left
-        Right
     End Enum
 
     Public Enum MultiRowSelectionMode
@@ -74,9 +63,6 @@ Namespace GrapeCity.Win.MultiRow
 
     Public Enum ResizeMode
         None
-        Horizontal
-        Vertical
-        Both
     End Enum
 
     ' Which part of the grid a cell event came from.

@@ -27,12 +27,6 @@ Namespace GrapeCity.Win.MultiRow
             mGrid = grid
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mGrid.RowCount
-            End Get
-        End Property
-
         Default Public ReadOnly Property Item(index As Integer) As Row
             Get
                 Return mGrid.GetRow(index)
@@ -41,8 +35,8 @@ Namespace GrapeCity.Win.MultiRow
     End Class
 
     ' Draws the template's column headers at the top and one Row block per row of DataSource
-    ' (a DataTable, shown through its DefaultView, or a DataView). The header scrolls only
-    ' sideways; rows scroll by whole rows.
+    ' (a DataTable, shown through its DefaultView). The header scrolls only sideways; rows
+    ' scroll by whole rows.
     Public Class GcMultiRow
         Inherits Control
         Implements ISupportInitialize
@@ -97,10 +91,8 @@ Namespace GrapeCity.Win.MultiRow
                 Dim view As DataView = Nothing
                 If TypeOf value Is DataTable Then
                     view = DirectCast(value, DataTable).DefaultView
-                ElseIf TypeOf value Is DataView Then
-                    view = DirectCast(value, DataView)
                 ElseIf value IsNot Nothing Then
-                    Throw New ArgumentException("DataSource must be a DataTable, a DataView or Nothing.")
+                    Throw New ArgumentException("DataSource must be a DataTable or Nothing.")
                 End If
                 If mView IsNot Nothing Then RemoveHandler mView.ListChanged, AddressOf OnListChanged
                 mDataSource = value
@@ -172,7 +164,7 @@ Namespace GrapeCity.Win.MultiRow
 
         Friend Function GetRow(index As Integer) As Row
             If index < 0 OrElse index >= RowCount Then Throw New ArgumentOutOfRangeException(NameOf(index))
-            Dim row As New Row(index)
+            Dim row As New Row()
             If mTemplate IsNot Nothing Then
                 row.Width = mTemplate.Row.Width
                 row.Height = mTemplate.Row.Height
@@ -434,8 +426,6 @@ Namespace GrapeCity.Win.MultiRow
                 format.LineAlignment = CType((align - 1) \ 3, StringAlignment)
                 If style.WordWrap <> MultiRowTriState.True Then format.FormatFlags = StringFormatFlags.NoWrap
                 Dim area = Rectangle.Inflate(bounds, -2, -1)
-                If format.Alignment = StringAlignment.Near Then area.X += style.TextIndent : area.Width -= style.TextIndent
-                If format.Alignment = StringAlignment.Far Then area.Width -= style.TextIndent
                 Dim effect = If(style.TextEffect = TextEffect.Shadow, SystemColors.ControlDarkDark,
                              If(style.TextEffect = TextEffect.Emboss, SystemColors.ControlLightLight, Color.Empty))
                 If Not effect.IsEmpty AndAlso Not selected Then
@@ -460,10 +450,8 @@ Namespace GrapeCity.Win.MultiRow
         ' One side of a border; (dx, dy) points inwards, where a Double line draws its second stroke.
         Private Shared Sub DrawSide(g As Graphics, line As Line, x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer, dx As Integer, dy As Integer)
             If line.Style = LineStyle.None Then Return
-            Dim width = If(line.Style = LineStyle.Medium, 2, If(line.Style = LineStyle.Thick, 3, 1))
-            Using pen As New Pen(line.Color, width)
-                If line.Style = LineStyle.Hair OrElse line.Style = LineStyle.Dotted Then pen.DashStyle = DashStyle.Dot
-                If line.Style = LineStyle.Dashed Then pen.DashStyle = DashStyle.Dash
+            Using pen As New Pen(line.Color)
+                If line.Style = LineStyle.Hair Then pen.DashStyle = DashStyle.Dot
                 g.DrawLine(pen, x1, y1, x2, y2)
                 If line.Style = LineStyle.Double Then g.DrawLine(pen, x1 + dx, y1 + dy, x2 + dx, y2 + dy)
             End Using

@@ -24,21 +24,10 @@ Namespace GrapeCity.Win.MultiRow
         End Property
     End Class
 
-    ' In a template, the section repeated for every data row (Index -1). Taken from
-    ' GcMultiRow.Rows or CurrentRow, one data row: Index is its row index and each cell's
-    ' Value is that row's value for the cell's DataField.
+    ' In a template, the section repeated for every data row. Taken from GcMultiRow.Rows
+    ' or CurrentRow, one data row: each cell's Value is that row's value for the cell's DataField.
     Public Class Row
         Inherits Section
-
-        Public Sub New()
-            Index = -1
-        End Sub
-
-        Friend Sub New(index As Integer)
-            Me.Index = index
-        End Sub
-
-        Public ReadOnly Property Index As Integer
     End Class
 
     Public Class ColumnHeaderSection

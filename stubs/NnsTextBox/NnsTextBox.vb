@@ -9,8 +9,6 @@ Namespace NnsTextBox
 
         Public Enum CHAR_MODE
             全角半角 = 0    ' any character
-            半角 = 1        ' half-width only
-            全角 = 2        ' full-width only
         End Enum
 
         Public Enum USE_MODE
@@ -62,28 +60,13 @@ Namespace NnsTextBox
 
         ' Whether a typed character may go into the box in the current mode.
         Private Function Accepts(ByVal c As Char) As Boolean
-            If NnsOnlyChar <> "" AndAlso NnsOnlyChar.IndexOf(c) < 0 Then Return False
             Select Case NnsMode
                 Case USE_MODE.数値
-                    Return (c >= "0"c AndAlso c <= "9"c) OrElse (c = "-"c AndAlso Nnsﾏｲﾅｽ) OrElse (c = "."c AndAlso NnsDecimal > 0)
+                    Return (c >= "0"c AndAlso c <= "9"c) OrElse (c = "."c AndAlso NnsDecimal > 0)
                 Case USE_MODE.日付
                     Return (c >= "0"c AndAlso c <= "9"c) OrElse c = "/"c
-                Case Else
-                    If NnsCharMode = CHAR_MODE.半角 AndAlso ByteLen(c) <> 1 Then Return False
-                    If NnsCharMode = CHAR_MODE.全角 AndAlso ByteLen(c) <> 2 Then Return False
-                    Dim rest As String = Text.Remove(SelectionStart, SelectionLength)
-                    Dim n As Integer = ByteLen(c)
-                    For Each r As Char In rest
-                        n += ByteLen(r)
-                    Next
-                    Return n <= NnsMaxByte
             End Select
-        End Function
-
-        ' Shift-JIS width: ASCII and half-width katakana take one byte, everything else two.
-        Private Shared Function ByteLen(ByVal c As Char) As Integer
-            If AscW(c) < &H80 OrElse (AscW(c) >= &HFF61 AndAlso AscW(c) <= &HFF9F) Then Return 1
-            Return 2
+            Return True
         End Function
 
         Protected Overrides Sub OnValidating(ByVal e As CancelEventArgs)
@@ -114,8 +97,6 @@ Namespace NnsTextBox
                         End If
                         Text = d.ToString("yyyy/MM/dd", CultureInfo.InvariantCulture)
                     End If
-                Case Else
-                    If s = "" AndAlso NnsDefault <> "" Then Text = NnsDefault
             End Select
             NnsErrValue = False
         End Sub

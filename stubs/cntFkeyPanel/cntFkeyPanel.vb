@@ -13,16 +13,6 @@ Namespace cntFkeyPanel
         Public Event cntFkey_Mouse(ByVal e As Boolean, ByVal intI As Integer)
 
         Public WithEvents btn1 As Button
-        Public WithEvents btn2 As Button
-        Public WithEvents btn3 As Button
-        Public WithEvents btn4 As Button
-        Public WithEvents btn5 As Button
-        Public WithEvents btn6 As Button
-        Public WithEvents btn7 As Button
-        Public WithEvents btn8 As Button
-        Public WithEvents btn9 As Button
-        Public WithEvents btn10 As Button
-        Public WithEvents btn11 As Button
         Public WithEvents btn12 As Button
 
         Private ReadOnly mlblMsg As New Label()
@@ -63,9 +53,7 @@ Namespace cntFkeyPanel
                 Me.Controls.Add(b)
                 x += If(i Mod 4 = 0, 90, 82)
             Next
-            btn1 = mbtn(1) : btn2 = mbtn(2) : btn3 = mbtn(3) : btn4 = mbtn(4)
-            btn5 = mbtn(5) : btn6 = mbtn(6) : btn7 = mbtn(7) : btn8 = mbtn(8)
-            btn9 = mbtn(9) : btn10 = mbtn(10) : btn11 = mbtn(11) : btn12 = mbtn(12)
+            btn1 = mbtn(1) : btn12 = mbtn(12)
 
             ShowPage(1)
         End Sub
