@@ -6,8 +6,7 @@ Namespace FrmMs_Get
     ''' <summary>
     ''' Lists master mintInMaster of company mintInKaisya and returns the row picked with Enter or a
     ''' double-click in mlngOutCD / mstrOutNM. Only master 14 (buyers, TANTO) is known; any other
-    ''' master lists nothing. Condition 1, when flagged, narrows the code range; condition 2 has no
-    ''' meaning for a one-key master and is kept only.
+    ''' master lists nothing. Conditions 1 and 2 are kept only: the program never flags them.
     ''' </summary>
     Public Class mFrmMs_Get
         Inherits CodeListForm
@@ -30,20 +29,16 @@ Namespace FrmMs_Get
         End Sub
 
         Protected Overrides Function fncReadRows() As List(Of CodeRow)
-            Dim lngS As Long = If(mblnInCond1_Flag, mlngInCond1_From, 0)
-            Dim lngE As Long = If(mblnInCond1_Flag, mlngInCond1_To, 0)
             Select Case mintInMaster
                 Case 14 '担当者(バイヤー)
-                    Return fncReadRange("SELECT CD, NM FROM TANTO WHERE KAISYA = :KAISYA AND CD BETWEEN :CD_S AND :CD_E ORDER BY CD", lngS, lngE)
+                    Return fncReadRange("SELECT CD, NM FROM TANTO WHERE KAISYA = :KAISYA AND CD BETWEEN :CD_S AND :CD_E ORDER BY CD", 0, 0)
                 Case Else
                     Return New List(Of CodeRow)
             End Select
         End Function
 
         Protected Overrides Function fncCaption() As String
-            Dim strName As String = If(mintInMaster = 14, "担当者", "マスタ") & "検索"
-            If mblnInCond1_Flag Then strName &= String.Format("  {0} {1}～{2}", mstrInCond1_Name, mlngInCond1_From, mlngInCond1_To)
-            Return strName
+            Return If(mintInMaster = 14, "担当者", "マスタ") & "検索"
         End Function
 
         Protected Overrides Function fncKaisya() As Integer
