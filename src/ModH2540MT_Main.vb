@@ -314,4 +314,27 @@ Public Module ModH2540MT_Main
     End Structure
 #End Region
 
+#Region "SQL"
+    ''' <summary>
+    ''' " AND 列 IN (:名前0, :名前1 …)" を作り、カンマ区切りのコードをバインド変数として lstParam に積む。コードがなければ空。
+    ''' </summary>
+    Public Function fncSQL_IN(ByVal strColumn As String, ByVal strName As String, ByVal strCdList As String, ByVal lstParam As List(Of OracleParameter)) As String
+        Dim lstValue As New List(Of Object)
+        For Each strCd As String In If(strCdList, "").Split(","c)
+            If strCd.Trim <> "" Then lstValue.Add(CInt(strCd))
+        Next
+        Return fncSQL_IN(strColumn, strName, lstValue, lstParam)
+    End Function
+
+    Public Function fncSQL_IN(ByVal strColumn As String, ByVal strName As String, ByVal lstValue As List(Of Object), ByVal lstParam As List(Of OracleParameter)) As String
+        Dim lstName As New List(Of String)
+        If lstValue.Count = 0 Then Return ""
+        For intI As Integer = 0 To lstValue.Count - 1
+            lstName.Add(":" & strName & intI)
+            lstParam.Add(New OracleParameter(strName & intI, lstValue(intI)))
+        Next
+        Return "   AND " & strColumn & " IN (" & String.Join(", ", lstName) & ")" & vbNewLine
+    End Function
+#End Region
+
 End Module

@@ -34,13 +34,13 @@ Partial Public Class frmH2540MT
             End If
             .int開始週 = fncCheck_CInt(txt開始週.Text)
 
-            .strMAKER2 = fncSQL_IN("MAKER", .strMAKER_CD)
-            .strSIIRE2 = fncSQL_IN("SIIRE", .strSIIRE_CD)
-            .strKISETU2 = fncSQL_IN("KISETU", .strSEASON_CD)
-            .strBUMON2 = fncSQL_IN("BUMON", .strBUMON_CD)
-            .strCLASS = fncSQL_IN("CLASS", .strCLASS_CD)
-            .strREPORT = fncSQL_IN("REPOT", .strReportCode)
-            .strTANTO = fncSQL_IN("TANTO", If(fncCheck_CInt(txtTanto.Text) = 0, "", txtTanto.Text))
+            .strMAKER2 = fncSQL_IN("SYH.MAKER", "MAKER", .strMAKER_CD, mlstSQLParam)
+            .strSIIRE2 = fncSQL_IN("SYH.SIIRE", "SIIRE", .strSIIRE_CD, mlstSQLParam)
+            .strKISETU2 = fncSQL_IN("SYH.KISETU", "KISETU", .strSEASON_CD, mlstSQLParam)
+            .strBUMON2 = fncSQL_IN("SYH.BUMON", "BUMON", .strBUMON_CD, mlstSQLParam)
+            .strCLASS = fncSQL_IN("SYH.CLASS", "CLASS", .strCLASS_CD, mlstSQLParam)
+            .strREPORT = fncSQL_IN("SYH.REPOT", "REPOT", .strReportCode, mlstSQLParam)
+            .strTANTO = fncSQL_IN("SYH.TANTO", "TANTO", If(fncCheck_CInt(txtTanto.Text) = 0, "", txtTanto.Text), mlstSQLParam)
 
             Dim lstHINBAN As New List(Of Object)
             If .intHinban_Sel <> 0 Then
@@ -48,7 +48,7 @@ Partial Public Class frmH2540MT
                     If udtHinban.blnBSEL Then lstHINBAN.Add(udtHinban.strCd.ToUpper)
                 Next
             End If
-            .strHINBAN2 = fncSQL_IN("HINBAN", lstHINBAN)
+            .strHINBAN2 = fncSQL_IN("SYH.HINBAN", "HINBAN", lstHINBAN, mlstSQLParam)
         End With
 
         Return True
@@ -66,29 +66,6 @@ Partial Public Class frmH2540MT
         End If
         intDate = CInt(Format(dtmDate, "yyyyMMdd"))
         Return True
-    End Function
-
-    ''' <summary>
-    ''' " AND SYH.列 IN (:列1, :列2 …)" を作り値をバインド変数に積む。選択がなければ空。
-    ''' </summary>
-    Private Function fncSQL_IN(ByVal strColumn As String, ByVal strCdList As String) As String
-        Dim lstValue As New List(Of Object)
-        If Not String.IsNullOrEmpty(strCdList) Then
-            For Each strCd As String In strCdList.Split(","c)
-                lstValue.Add(CInt(strCd))
-            Next
-        End If
-        Return fncSQL_IN(strColumn, lstValue)
-    End Function
-
-    Private Function fncSQL_IN(ByVal strColumn As String, ByVal lstValue As List(Of Object)) As String
-        If lstValue.Count = 0 Then Return ""
-        Dim lstName As New List(Of String)
-        For intI As Integer = 0 To lstValue.Count - 1
-            lstName.Add(":" & strColumn & intI)
-            subSQLParam(strColumn & intI, lstValue(intI))
-        Next
-        Return "   AND SYH." & strColumn & " IN (" & String.Join(", ", lstName) & ")" & vbNewLine
     End Function
 
     ''' <summary>

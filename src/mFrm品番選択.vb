@@ -23,28 +23,13 @@ Public Class mFrm品番選択
 
         strSQL = "SELECT HINBAN AS CD, MAX(NM) AS NM FROM SYOHN WHERE KAISYA = :KAISYA AND LENGTH(TRIM(HINBAN)) > 0"
         If gintSwitchMakerSiire = 0 Then
-            strSQL = strSQL & fncInList("MAKER", mstrMakerList, lstParam)
+            strSQL = strSQL & fncSQL_IN("MAKER", "MAKER", mstrMakerList, lstParam)
         Else
-            strSQL = strSQL & fncInList("SIIRE", mstrMakerList, lstParam)
+            strSQL = strSQL & fncSQL_IN("SIIRE", "SIIRE", mstrMakerList, lstParam)
         End If
-        strSQL = strSQL & fncInList("BUMON", mstrBumonList, lstParam)
+        strSQL = strSQL & fncSQL_IN("BUMON", "BUMON", mstrBumonList, lstParam)
         strSQL = strSQL & " GROUP BY HINBAN ORDER BY HINBAN"
         Return fncQuery(strSQL, lstParam.ToArray())
-    End Function
-
-    ''' <summary>カンマ区切りのコードごとにパラメータを足し " AND 列 IN (:p0, :p1 ...)" を返す。空なら ""</summary>
-    Private Shared Function fncInList(ByVal strCol As String, ByVal strList As String, ByVal lstParam As List(Of OracleParameter)) As String
-        Dim lstName As New List(Of String)
-        Dim strName As String
-
-        For Each strCd As String In If(strList, "").Split(","c)
-            If strCd.Trim() = "" Then Continue For
-            strName = "p" & lstParam.Count
-            lstParam.Add(New OracleParameter(strName, CInt(strCd)))
-            lstName.Add(":" & strName)
-        Next
-        If lstName.Count = 0 Then Return ""
-        Return " AND " & strCol & " IN (" & String.Join(", ", lstName) & ")"
     End Function
 
     Protected Overrides Function fncPrevious() As List(Of String)
