@@ -314,7 +314,19 @@ Public Module ModH2540MT_Main
     End Structure
 #End Region
 
-#Region "SQL"
+#Region "画面・SQL"
+    ''' <summary>
+    ''' 開いているメイン画面。閉じた(破棄済みの)画面が一覧に残っていることがあるので、それは除く。なければ Nothing。
+    ''' </summary>
+    Public Function fncMainForm() As frmH2540MT
+        For Each frmOpen As Form In Application.OpenForms
+            If TypeOf frmOpen Is frmH2540MT AndAlso Not frmOpen.IsDisposed Then
+                Return DirectCast(frmOpen, frmH2540MT)
+            End If
+        Next
+        Return Nothing
+    End Function
+
     ''' <summary>
     ''' " AND 列 IN (:名前0, :名前1 …)" を作り、カンマ区切りのコードをバインド変数として lstParam に積む。コードがなければ空。
     ''' </summary>

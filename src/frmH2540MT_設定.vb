@@ -58,13 +58,9 @@ Public Class frmH2540MT_設定
             .XmlCSV_WRITE_Last = gintIniCSV_WRITE_Last.ToString
             .XmlPDF_PATH = gstrIniPDF_PATH
         End With
-        '閉じた(破棄済みの)画面が残っていることがあるので、開いている画面に設定する
-        For Each frmOpen As Form In Application.OpenForms
-            If TypeOf frmOpen Is frmH2540MT AndAlso Not frmOpen.IsDisposed Then
-                DirectCast(frmOpen, frmH2540MT).subプリンター設定(CStr(cboPrinter.SelectedItem))
-                Exit For
-            End If
-        Next
+        If fncMainForm() IsNot Nothing Then
+            fncMainForm().subプリンター設定(CStr(cboPrinter.SelectedItem))
+        End If
         DialogResult = DialogResult.OK
     End Sub
 End Class

@@ -24,14 +24,7 @@ Public Class mFrmRptPrint
     End Sub
 
     Private Sub mFrmRptPrint_Load(sender As Object, e As EventArgs) Handles Me.Load
-        '開いているメイン画面(破棄済みのものは除く)
-        mMain = Nothing
-        For Each frmOpen As Form In Application.OpenForms
-            If TypeOf frmOpen Is frmH2540MT AndAlso Not frmOpen.IsDisposed Then
-                mMain = DirectCast(frmOpen, frmH2540MT)
-                Exit For
-            End If
-        Next
+        mMain = fncMainForm()
 
         If gintPrintType = 1 Then
             Text = gHeaderTitle & " 明細印刷"
