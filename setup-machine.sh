@@ -23,8 +23,13 @@ fi
 
 # PostgreSQL
 ver=$(ls /usr/lib/postgresql | sort -n | tail -1)
-pg_ctlcluster "$ver" main status >/dev/null 2>&1 || pg_ctlcluster "$ver" main start
-for i in $(seq 1 30); do su postgres -c "psql -tAc 'SELECT 1'" >/dev/null 2>&1 && break; sleep 1; done
+# A server killed when a session ends can stay listed for a moment as a zombie, and "status" then
+# says it runs; so "start" is tried again until the server answers.
+for i in $(seq 1 60); do
+  su postgres -c "psql -tAc 'SELECT 1'" >/dev/null 2>&1 && break
+  pg_ctlcluster "$ver" main start >/dev/null 2>&1 || true
+  sleep 1
+done
 psql_su() { su postgres -c "psql -v ON_ERROR_STOP=1 -tAc \"$1\""; }
 [ "$(psql_su "SELECT 1 FROM pg_roles WHERE rolname='h2540mt'")" = 1 ] || psql_su "CREATE ROLE h2540mt LOGIN CREATEDB PASSWORD 'h2540mt'"
 psql_su "ALTER ROLE h2540mt CREATEDB" >/dev/null
