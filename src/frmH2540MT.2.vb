@@ -311,12 +311,12 @@ Partial Public Class frmH2540MT
                 .mintmaker_Max = gudt検索条件.intmaker_Max
 
                 '初期値
-                If gudt項目Data(8).mintFlag = 1 Then
-                    .mintGroup_S = CInt(gudt項目Data(8).mlngInitFrom)
+                If gudt項目Data(5).mintFlag = 1 Then
+                    .mintGroup_S = CInt(gudt項目Data(5).mlngInitFrom)
                     If gudt項目Data(5).mintToTxtFlag = 0 Then
-                        .mintGroup_E = CInt(gudt項目Data(8).mlngInitFrom)
+                        .mintGroup_E = CInt(gudt項目Data(5).mlngInitFrom)
                     Else
-                        .mintGroup_E = CInt(gudt項目Data(8).mlngInitTo)
+                        .mintGroup_E = CInt(gudt項目Data(5).mlngInitTo)
                     End If
                 End If
                 ' CInt throws OverflowException if the stored Long is outside the Integer range.
@@ -400,11 +400,11 @@ Partial Public Class frmH2540MT
 
                 '初期値
                 If gudt項目Data(5).mintFlag = 1 Then
-                    .mintGroup_S = CInt(gudt項目Data(7).mlngInitFrom)
+                    .mintGroup_S = CInt(gudt項目Data(5).mlngInitFrom)
                     If gudt項目Data(5).mintToTxtFlag = 0 Then
-                        .mintGroup_E = CInt(gudt項目Data(7).mlngInitFrom)
+                        .mintGroup_E = CInt(gudt項目Data(5).mlngInitFrom)
                     Else
-                        .mintGroup_E = CInt(gudt項目Data(7).mlngInitTo)
+                        .mintGroup_E = CInt(gudt項目Data(5).mlngInitTo)
                     End If
                 End If
                 .mintSiire_S = CInt(gudt項目Data(7).mlngInitFrom)

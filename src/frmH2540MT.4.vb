@@ -273,7 +273,7 @@ Partial Public Class frmH2540MT
 
                     Case I項目.Btn選択_クラス
                         gudt検索条件.strCLASS_CD = ""
-                        gudt検索条件.strTENPO_NM = ""
+                        gudt検索条件.strCLASS_NM = ""
                         .lbl選択件数_クラス.Text = "0件"
 
                     Case I項目.Btn選択_レポート

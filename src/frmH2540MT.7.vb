@@ -162,6 +162,7 @@ Partial Public Class frmH2540MT
                 End If
 
             End With
+            frmFREE.Dispose()
         End If
 
     End Sub
@@ -267,6 +268,7 @@ Partial Public Class frmH2540MT
                 End If
 
             End With
+            frmFREE.Dispose()
         End If
 
     End Sub
@@ -350,14 +352,14 @@ Partial Public Class frmH2540MT
                 .mstr名称 = Replace(Replace(gudt項目Data(6).mstrName, "*", ""), ":", "")
                 .mintBumon_Max = gudt検索条件.intBumon_Max
                 ' A group range is passed only when field 5's flag is 1. The start comes from
-                ' field 6's InitFrom. When field 5 has no To text, the end equals the start, which
+                ' field 5's InitFrom. When field 5 has no To text, the end equals the start, which
                 ' gives a single group.
                 If gudt項目Data(5).mintFlag = 1 Then
-                    .mintGroup_S = gudt項目Data(6).mlngInitFrom
+                    .mintGroup_S = gudt項目Data(5).mlngInitFrom
                     If gudt項目Data(5).mintToTxtFlag = 0 Then
-                        .mintGroup_E = gudt項目Data(6).mlngInitFrom
+                        .mintGroup_E = gudt項目Data(5).mlngInitFrom
                     Else
-                        .mintGroup_E = gudt項目Data(6).mlngInitTo
+                        .mintGroup_E = gudt項目Data(5).mlngInitTo
                     End If
                 End If
                 .mintBumon_S = gudt項目Data(6).mlngInitFrom

@@ -69,6 +69,32 @@ Public Class SelectionTests
     End Sub
 
     <Fact>
+    Public Sub GroupField_HandsItsRangeToTheDepartmentAndSupplierDialogs()
+        Dim definition = IO.Path.Combine(AppDir, "INI", "H2540MT_ファーストセラー.xml")
+        Dim sjis = Text.Encoding.GetEncoding("Shift_JIS")
+        OnUi(Sub()
+                 StartScreen()
+                 Form.Close()
+             End Sub)
+        ' Field 5 (分類) on, with the range 3 to 5; the department and supplier fields keep 0 to 9999 and more.
+        Dim definitionText = IO.File.ReadAllText(definition, sjis)
+        Dim line = definitionText.Split({vbLf}, StringSplitOptions.None).First(Function(l) l.Contains("<Xml分類>"))
+        Dim fields = line.Split(","c)
+        fields(2) = "0001" : fields(13) = "3" : fields(14) = "5"
+        IO.File.WriteAllText(definition, definitionText.Replace(line, String.Join(",", fields)), sjis)
+        OnUi(Sub()
+                 StartScreen()
+                 For Each button As String In {"btn選択_部門", "btn選択_仕入先"}
+                     Answer(Of Form)(Sub(d) d.CancelButton.PerformClick())
+                     Ctl(Of Button)(button).PerformClick()
+                     Pump()
+                 Next
+                 Assert.Equal({3, 5}, {gFrm部門選択.mintGroup_S, gFrm部門選択.mintGroup_E})
+                 Assert.Equal({3, 5}, {gFrm仕入選択.mintGroup_S, gFrm仕入選択.mintGroup_E})
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PartNumberDialog_ListsOnlyThePickedMakersPartNumbers()
         OnUi(Sub()
                  StartScreen()
