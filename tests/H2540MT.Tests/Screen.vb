@@ -12,6 +12,7 @@ Public MustInherit Class ScreenTest
 
     Protected Const TestDb As String = "h2540mt_test"
     Protected Shared ReadOnly AppDir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+    Protected Shared ReadOnly DefinitionFile As String = Path.Combine(AppDir, "INI", "H2540MT_ファーストセラー.xml")
     Protected Form As frmH2540MT
     Protected ReadOnly Messages As New List(Of String)
 
@@ -28,7 +29,7 @@ Public MustInherit Class ScreenTest
             If statement.Split({vbLf}, StringSplitOptions.None).Any(Function(l) l.Trim <> "" AndAlso Not l.Trim.StartsWith("--")) Then Sql(statement)
         Next
         Directory.CreateDirectory(Path.Combine(AppDir, "INI"))
-        File.Delete(Path.Combine(AppDir, "INI", "H2540MT_ファーストセラー.xml"))
+        File.Delete(DefinitionFile)
         File.WriteAllText(Path.Combine(AppDir, "INI", "初期設定.xml"),
             "<?xml version=""1.0"" encoding=""utf-8""?><XmlInitData>" &
             "<XmlDB接続>" & ConnString(TestDb) & "</XmlDB接続><Xml会社>1</Xml会社><Xml店舗>2</Xml店舗><Xml端末>3</Xml端末>" &

@@ -7,8 +7,6 @@ Imports Xunit
 Public Class ScreenTests
     Inherits ScreenTest
 
-    Private ReadOnly DefinitionFile As String = Path.Combine(AppDir, "INI", "H2540MT_ファーストセラー.xml")
-
     <Fact>
     Public Sub Start_OpensWithHeadPanelDefaultsAndKeys()
         Sql("INSERT INTO TANTO VALUES (1, 7, '山田')")

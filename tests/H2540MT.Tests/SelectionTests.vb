@@ -70,18 +70,17 @@ Public Class SelectionTests
 
     <Fact>
     Public Sub GroupField_HandsItsRangeToTheDepartmentAndSupplierDialogs()
-        Dim definition = IO.Path.Combine(AppDir, "INI", "H2540MT_ファーストセラー.xml")
         Dim sjis = Text.Encoding.GetEncoding("Shift_JIS")
         OnUi(Sub()
                  StartScreen()
                  Form.Close()
              End Sub)
         ' Field 5 (分類) on, with the range 3 to 5; the department and supplier fields keep 0 to 9999 and more.
-        Dim definitionText = IO.File.ReadAllText(definition, sjis)
+        Dim definitionText = IO.File.ReadAllText(DefinitionFile, sjis)
         Dim line = definitionText.Split({vbLf}, StringSplitOptions.None).First(Function(l) l.Contains("<Xml分類>"))
         Dim fields = line.Split(","c)
         fields(2) = "0001" : fields(13) = "3" : fields(14) = "5"
-        IO.File.WriteAllText(definition, definitionText.Replace(line, String.Join(",", fields)), sjis)
+        IO.File.WriteAllText(DefinitionFile, definitionText.Replace(line, String.Join(",", fields)), sjis)
         OnUi(Sub()
                  StartScreen()
                  For Each button As String In {"btn選択_部門", "btn選択_仕入先"}
