@@ -17,44 +17,23 @@ Partial Public Class frmH2540MT
         Dim dtr表示 As DataRow
         Dim str検索条件1 As String = ""
         Dim strHINBAN As String = ""
-        Dim str売上_SQL As String
-        Dim str在庫_SQL As String
-        Dim str仕入_SQL As String
         Dim str売上日 As String = ""
         Dim str在庫日 As String = ""
         Dim str仕入日 As String
-        Dim str売上0日 As String
-        Dim str売上0 As String
-        Dim str商品0 As String
-        Dim str商品1 As String
 
         Dim decOpe As Decimal = 0          'Ope
-        Dim strHINBAN_TMP As String = ""
-        Dim strTANTO_TMP As String = ""
 
         str仕入日 = ""
-        str売上0日 = ""
         decOpe = 0
         If gudt検索条件.bln指定日基準 = True Then
             str売上日 = fncSQL_URIAGE_指定日基準()
             str在庫日 = fncSQL_ZAIKO_指定日基準()
             str仕入日 = fncSQL_SIIRE_指定日基準()
-            str売上0日 = fncSQL_BAIHN()
         Else
             str売上日 = fncSQL_URIAGE_投入日基準()
             str在庫日 = fncSQL_ZAIKO_投入日基準()
             str仕入日 = fncSQL_SIIRE_投入日基準()
-            str売上0日 = fncSQL_BAIHN()
         End If
-
-        strHINBAN_TMP = gudt検索条件.strMAKER2
-        strTANTO_TMP = gudt検索条件.strSIIRE2
-        str売上0 = gudt検索条件.strTANTO
-        str商品0 = gudt検索条件.strCLASS
-        str売上_SQL = gudt検索条件.strREPORT
-        str在庫_SQL = gudt検索条件.strKISETU2
-        str仕入_SQL = gudt検索条件.strBUMON2
-        str商品1 = gudt検索条件.strHINBAN2
 
         str検索条件1 = ""
 
@@ -89,14 +68,14 @@ Partial Public Class frmH2540MT
             str検索条件1 &= "   AND SYH.TENPO  IN(" & gudt検索条件.strTENPO_CD & ")" & vbNewLine
         End If
 
-        str検索条件1 &= strHINBAN_TMP      '       メーカー
-        str検索条件1 &= strTANTO_TMP      '       仕入先
-        str検索条件1 &= str在庫_SQL                  '       季節
-        str検索条件1 &= str仕入_SQL                  '       部門
-        str検索条件1 &= str商品1                  '      品番
-        str検索条件1 &= str売上0                  '      担当
-        str検索条件1 &= str商品0           '      クラス
-        str検索条件1 &= str売上_SQL                  '       レポート
+        str検索条件1 &= gudt検索条件.strMAKER2      '       メーカー
+        str検索条件1 &= gudt検索条件.strSIIRE2      '       仕入先
+        str検索条件1 &= gudt検索条件.strKISETU2                  '       季節
+        str検索条件1 &= gudt検索条件.strBUMON2                  '       部門
+        str検索条件1 &= gudt検索条件.strHINBAN2                  '      品番
+        str検索条件1 &= gudt検索条件.strTANTO                  '      担当
+        str検索条件1 &= gudt検索条件.strCLASS           '      クラス
+        str検索条件1 &= gudt検索条件.strREPORT                  '       レポート
         str検索条件1 &= "   AND SYH.KAISYA = TARGET.KAISYA                                " & vbNewLine
         str検索条件1 &= "   AND SYH.TENPO = TARGET.TENPO                                  " & vbNewLine
         str検索条件1 &= "   AND SYH.CD = TARGET.CD                                        " & vbNewLine

@@ -154,12 +154,6 @@ Partial Public Class frmH2540MT
         Return fncSQL_SIIRE_指定日基準()
     End Function
 
-    ''' <summary>売変: 店舗・JAN ごとの最終売変日</summary>
-    Private Function fncSQL_BAIHN() As String
-        subSQLParam("KAISYA", gintIni会社)
-        Return " ( SELECT TENPO, JAN, MAX(SDATE) AS BHN_DATE FROM BAISJ_M2 WHERE KAISYA = :KAISYA AND DELDATE = 0 GROUP BY TENPO, JAN ) "
-    End Function
-
     ''' <summary>検索対象の商品(WITH 句の名前)</summary>
     Private Function v_syohn() As String
         Return "V_SYOHN"
