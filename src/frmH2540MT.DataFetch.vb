@@ -418,10 +418,10 @@ Partial Public Class frmH2540MT
                 dtr表示.Item("WEEK2") = "2週前"
                 dtr表示.Item("WEEK3") = "3週前"
             Else
-                dtr表示.Item("WEEK0") = CType(gudt検索条件.int開始週 + 3, String) & "週～"
-                dtr表示.Item("WEEK1") = CType(gudt検索条件.int開始週 + 2, String) & "週目"
-                dtr表示.Item("WEEK2") = CType(gudt検索条件.int開始週 + 1, String) & "週目"
-                dtr表示.Item("WEEK3") = CType(gudt検索条件.int開始週 + 0, String) & "週目"
+                dtr表示.Item("WEEK0") = (gudt検索条件.int開始週 + 3) & "週～"
+                dtr表示.Item("WEEK1") = (gudt検索条件.int開始週 + 2) & "週目"
+                dtr表示.Item("WEEK2") = (gudt検索条件.int開始週 + 1) & "週目"
+                dtr表示.Item("WEEK3") = (gudt検索条件.int開始週 + 0) & "週目"
             End If
             dtr表示.Item("WEEK0_URIAGE") = CType(drwData("URI0_KOSU"), Decimal)
             dtr表示.Item("WEEK1_URIAGE") = CType(drwData("URI1_KOSU"), Decimal)

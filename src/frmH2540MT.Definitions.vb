@@ -253,7 +253,7 @@ Partial Public Class frmH2540MT
     Private Sub sub各項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
         With gudt項目Data(intI)
 
-            .mstrName = CStr(strData(1))
+            .mstrName = strData(1)
             .mintFlag = CInt(strData(2))
             .mintKey = CInt(strData(3))
             .mintPosX = CInt(strData(4))

@@ -218,13 +218,13 @@ Partial Public Class frmH2540MT
         gudt検索条件 = New ModH2540MT_Main.gudt検索条件Def
 
         'ラジオボタンの設定
-        rbn_指定日.Checked = gudtラジオボックス項目Data(CInt(I項目.R_抽出方法)).mblnchkNm1_Chk
-        rbn_投入日.Checked = gudtラジオボックス項目Data(CInt(I項目.R_抽出方法)).mblnchkNm2_Chk
-        rbn_商品コード.Checked = gudtラジオボックス項目Data(CInt(I項目.R_並替順)).mblnchkNm1_Chk
-        rbn_品番.Checked = gudtラジオボックス項目Data(CInt(I項目.R_並替順)).mblnchkNm2_Chk
+        rbn_指定日.Checked = gudtラジオボックス項目Data(I項目.R_抽出方法).mblnchkNm1_Chk
+        rbn_投入日.Checked = gudtラジオボックス項目Data(I項目.R_抽出方法).mblnchkNm2_Chk
+        rbn_商品コード.Checked = gudtラジオボックス項目Data(I項目.R_並替順).mblnchkNm1_Chk
+        rbn_品番.Checked = gudtラジオボックス項目Data(I項目.R_並替順).mblnchkNm2_Chk
 
-        gudt検索条件.lngUriKosu_F = gudt項目Data(CInt(I項目.T_売上個数)).mlngInitFrom
-        gudt検索条件.lngUriKosu_T = gudt項目Data(CInt(I項目.T_売上個数)).mlngInitTo
+        gudt検索条件.lngUriKosu_F = gudt項目Data(I項目.T_売上個数).mlngInitFrom
+        gudt検索条件.lngUriKosu_T = gudt項目Data(I項目.T_売上個数).mlngInitTo
 
         lbl選択件数_売上数.Text = "未設定"
 
@@ -438,7 +438,7 @@ Partial Public Class frmH2540MT
                 With ModH2540MT_Main.gobjCommDB
                     ' The panel message is replaced only when FncGET_MSG returns True. Otherwise
                     ' the previous text stays.
-                    If .FncGET_MSG(CInt(E_EIJI_MSG.Msg_PDF出力の実行), CInt(E_EIJI_MSG.Msg_PDF出力の実行)) Then
+                    If .FncGET_MSG(E_EIJI_MSG.Msg_PDF出力の実行, E_EIJI_MSG.Msg_PDF出力の実行) Then
                         CntFP.mcntFPstrMsg = .mstrMsg_1
                     End If
                 End With

@@ -164,7 +164,7 @@ Partial Public Class frmH2540MT
         ' Only row cells open the detail screen; header double-clicks are ignored.
         If (e.Scope = CellScope.Row AndAlso mrsMEISAI.RowCount > 0) Then
 
-            Dim targetRow As Row = CType(mrsMEISAI.Rows(e.RowIndex), Row)
+            Dim targetRow As Row = mrsMEISAI.Rows(e.RowIndex)
 
             Dim strHINBAN = CType(targetRow.Cells("HINBAN").Value, String)
             Dim cmaker As Integer
