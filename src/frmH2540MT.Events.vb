@@ -398,9 +398,7 @@ Partial Public Class frmH2540MT
             Case ModH2540MT_Main.FUNC_KEY.Key06_印刷
 
                 If gdtbMain.Rows.Count = 0 Then
-                    Dim strDSP As String
-                    strDSP = "印刷するデータを検索してから行います。"
-                    MessageBox.Show(strDSP, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show("印刷するデータを検索してから行います。", "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
 
@@ -428,9 +426,7 @@ Partial Public Class frmH2540MT
             Case ModH2540MT_Main.FUNC_KEY.Key07_PDF出力
 
                 If gdtbMain.Rows.Count = 0 Then
-                    Dim strDSP As String
-                    strDSP = "印刷するデータを検索してから行います。"
-                    MessageBox.Show(strDSP, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show("印刷するデータを検索してから行います。", "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
 
@@ -467,9 +463,7 @@ Partial Public Class frmH2540MT
 
             Case ModH2540MT_Main.FUNC_KEY.Key08_CSV出力
                 If gdtbMain.Rows.Count = 0 Then
-                    Dim strDSP As String
-                    strDSP = "印刷するデータを検索してから行います。"
-                    MessageBox.Show(strDSP, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show("印刷するデータを検索してから行います。", "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
 
@@ -492,9 +486,7 @@ Partial Public Class frmH2540MT
             Case ModH2540MT_Main.FUNC_KEY.Key05_明細印刷
 
                 If gdtbMain.Rows.Count = 0 Then
-                    Dim strDSP As String
-                    strDSP = "印刷するデータを検索してから行います。"
-                    MessageBox.Show(strDSP, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show("印刷するデータを検索してから行います。", "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
 

@@ -204,9 +204,6 @@ Partial Public Class frmH2540MT
 
     Private Sub subＣＳＶ書出処理()
 
-        Dim strPath As String
-        Dim strFile As String
-
         With gobjCommDB
             '--- 開始メッセージ設定
             If .FncGET_MSG(26, 26) Then         '選択された条件でＣＳＶ書出しを開始しますか？
@@ -232,8 +229,6 @@ Partial Public Class frmH2540MT
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".CSV"
 
         gobjCommDB.pfcCSV_Write_Main()
-
-        strPath = gobjCommDB.mstrCSV_Write_File_Name
 
         Select Case gobjCommDB.mintCSV_Write_Status
             Case 0                                  '正常
@@ -344,11 +339,9 @@ Partial Public Class frmH2540MT
 
     Private Function fncCSV_Write_Item() As Boolean
 
-        Dim lngRECORD_CNT As Integer
         Dim lngPROC_CNT As Integer
         Dim Write_Buffer As String
 
-        lngRECORD_CNT = gdtbMain.Columns.Count              'CSVレコード数
         lngPROC_CNT = 0
         ' Slot 0 is the progress total (row count), and slot 1 is the number of rows processed so
         ' far.

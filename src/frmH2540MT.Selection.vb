@@ -400,7 +400,6 @@ Partial Public Class frmH2540MT
     ''' <returns>書出し状態</returns>
     ''' -----------------------------------------------
     Private Function fncPDFFile_Out() As Integer
-        Dim strFileName As String
         Dim intStatus As Integer
 
         gobjCommDB.mstrCSV_Write_Title = Replace(Replace(gHeaderTitle, "　", ""), " ", "") & "ＰＤＦ書出し"
@@ -409,7 +408,6 @@ Partial Public Class frmH2540MT
         gobjCommDB.mstrCSV_Write_Filter = "PDFファイル(*.pdf)|*.PDF"
         gobjCommDB.mstrCSV_Write_Filter_Chk = ".PDF"
         gobjCommDB.pfcCSV_Write_Main()
-        strFileName = gobjCommDB.mstrCSV_Write_File_Name
         ' The status is read after pfcCSV_Write_Main returns, and it is also this function's
         ' result.
         intStatus = gobjCommDB.mintCSV_Write_Status
