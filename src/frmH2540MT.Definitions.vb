@@ -274,7 +274,7 @@ Partial Public Class frmH2540MT
 
             ' Item 16 keeps its initial From/To values as text, with To trimmed. All other items
             ' parse them with CLng, so those fields must be numeric.
-            If intI = 16 Then
+            If intI = I項目.Btn選択_品番 Then
                 .mstrInitFrom = strData(13)
                 .mstrInitTo = strData(14).Trim
             Else
@@ -296,16 +296,16 @@ Partial Public Class frmH2540MT
     Public Sub Subメーカー自由選択()
         ' The dialog opens only for flag 10 or 11. Any other flag leaves the search conditions
         ' unchanged.
-        If gudt項目Data(8).mintFlag = 10 Or gudt項目Data(8).mintFlag = 11 Then
+        If gudt項目Data(I項目.Btn選択_メーカー).mintFlag = 10 Or gudt項目Data(I項目.Btn選択_メーカー).mintFlag = 11 Then
 
             '単一選択
             With gFrmメーカー選択
                 ''テーブル設定
                 .gobjcommDB = gobjCommDB                              ''共通クラス
-                .mintメーカー選択 = gudt項目Data(8).mintFlag
+                .mintメーカー選択 = gudt項目Data(I項目.Btn選択_メーカー).mintFlag
                 ' This strips every "*" and ":" from the item label before passing it as the
                 ' dialog name, so "*Maker:" becomes "Maker".
-                .mstr名称 = Replace(Replace(gudt項目Data(8).mstrName, "*", ""), ":", "")
+                .mstr名称 = Replace(Replace(gudt項目Data(I項目.Btn選択_メーカー).mstrName, "*", ""), ":", "")
 
                 '検索最大値
                 .mintmaker_Max = gudt検索条件.intmaker_Max
@@ -320,8 +320,8 @@ Partial Public Class frmH2540MT
                     End If
                 End If
                 ' CInt throws OverflowException if the stored Long is outside the Integer range.
-                .mintmaker_S = CInt(gudt項目Data(8).mlngInitFrom)
-                .mintmaker_E = CInt(gudt項目Data(8).mlngInitTo)
+                .mintmaker_S = CInt(gudt項目Data(I項目.Btn選択_メーカー).mlngInitFrom)
+                .mintmaker_E = CInt(gudt項目Data(I項目.Btn選択_メーカー).mlngInitTo)
 
                 .gobjcommDB.mbln起動終了No_Log = True
 
@@ -386,14 +386,14 @@ Partial Public Class frmH2540MT
     ''' fields of the search conditions.
     ''' </summary>
     Public Sub Sub仕入先自由選択()
-        If gudt項目Data(7).mintFlag = 10 Or gudt項目Data(7).mintFlag = 11 Then
+        If gudt項目Data(I項目.Btn選択_仕入先).mintFlag = 10 Or gudt項目Data(I項目.Btn選択_仕入先).mintFlag = 11 Then
 
             '単一選択
             With gFrm仕入選択
                 ''テーブル設定
                 .gobjcommDB = gobjCommDB                              ''共通クラス
-                .mint仕入先選択 = gudt項目Data(7).mintFlag
-                .mstr名称 = Replace(Replace(gudt項目Data(7).mstrName, "*", ""), ":", "")
+                .mint仕入先選択 = gudt項目Data(I項目.Btn選択_仕入先).mintFlag
+                .mstr名称 = Replace(Replace(gudt項目Data(I項目.Btn選択_仕入先).mstrName, "*", ""), ":", "")
 
                 '検索最大値
                 .mintSiire_Max = gudt検索条件.intSiire_Max
@@ -407,8 +407,8 @@ Partial Public Class frmH2540MT
                         .mintGroup_E = CInt(gudt項目Data(5).mlngInitTo)
                     End If
                 End If
-                .mintSiire_S = CInt(gudt項目Data(7).mlngInitFrom)
-                .mintSiire_E = CInt(gudt項目Data(7).mlngInitTo)
+                .mintSiire_S = CInt(gudt項目Data(I項目.Btn選択_仕入先).mlngInitFrom)
+                .mintSiire_E = CInt(gudt項目Data(I項目.Btn選択_仕入先).mlngInitTo)
 
                 .gobjcommDB.mbln起動終了No_Log = True
 
@@ -455,22 +455,22 @@ Partial Public Class frmH2540MT
     ''' fields. No group range is passed here.
     ''' </summary>
     Public Sub Sub季節自由選択()
-        If gudt項目Data(19).mintFlag = 10 Or gudt項目Data(19).mintFlag = 11 Then
+        If gudt項目Data(I項目.Btn選択_シーズン).mintFlag = 10 Or gudt項目Data(I項目.Btn選択_シーズン).mintFlag = 11 Then
 
             '単一選択
             With gFrm季節選択
                 ''テーブル設定
                 .gobjcommDB = gobjCommDB                              ''共通クラス
-                .mint季節選択 = gudt項目Data(19).mintFlag
-                .mstr名称 = Replace(Replace(gudt項目Data(19).mstrName, "*", ""), ":", "")
+                .mint季節選択 = gudt項目Data(I項目.Btn選択_シーズン).mintFlag
+                .mstr名称 = Replace(Replace(gudt項目Data(I項目.Btn選択_シーズン).mstrName, "*", ""), ":", "")
 
                 '検索最大値
                 .mintKisetu_Max = gudt検索条件.intKisetu_Max
 
                 '初期値
 
-                .mintKisetu_S = CInt(gudt項目Data(19).mlngInitFrom)
-                .mintKisetu_E = CInt(gudt項目Data(19).mlngInitTo)
+                .mintKisetu_S = CInt(gudt項目Data(I項目.Btn選択_シーズン).mlngInitFrom)
+                .mintKisetu_E = CInt(gudt項目Data(I項目.Btn選択_シーズン).mlngInitTo)
 
                 .gobjcommDB.mbln起動終了No_Log = True
 

@@ -10,10 +10,10 @@ Partial Public Class frmH2540MT
 
         ' Entry 29 supplies the range dialog's caption and initial From/To values, and the current
         ' condition fills the dialog.
-        Dim mRange As New mFrm範囲指定Setting(gudt項目Data(29).mstrName,
-                                              gudt項目Data(29).mlngInitFrom,
-                                              gudt項目Data(29).mlngInitTo,
-                                              gudt項目Data(29).mstrMemo1)
+        Dim mRange As New mFrm範囲指定Setting(gudt項目Data(I項目.T_売上個数).mstrName,
+                                              gudt項目Data(I項目.T_売上個数).mlngInitFrom,
+                                              gudt項目Data(I項目.T_売上個数).mlngInitTo,
+                                              gudt項目Data(I項目.T_売上個数).mstrMemo1)
 
         Dim frmRange As New mFrm範囲指定(mRange, gudt検索条件.lngUriKosu_F, gudt検索条件.lngUriKosu_T)
 
@@ -24,8 +24,8 @@ Partial Public Class frmH2540MT
             gudt検索条件.lngUriKosu_T = frmRange.ToValue
 
             ' The condition counts as set unless both ends equal their initial values.
-            If gudt項目Data(29).mlngInitFrom = gudt検索条件.lngUriKosu_F _
-                AndAlso gudt項目Data(29).mlngInitTo = gudt検索条件.lngUriKosu_T Then
+            If gudt項目Data(I項目.T_売上個数).mlngInitFrom = gudt検索条件.lngUriKosu_F _
+                AndAlso gudt項目Data(I項目.T_売上個数).mlngInitTo = gudt検索条件.lngUriKosu_T Then
 
                 gudt検索条件.intUriKosu_Sel = 0
             Else

@@ -119,17 +119,17 @@ Partial Public Class frmH2540MT
 
         ' Class selection runs only when field 12's flag is 10 or 11. Otherwise the criteria are
         ' left untouched.
-        If gudt項目Data(12).mintFlag = 10 Or gudt項目Data(12).mintFlag = 11 Then
+        If gudt項目Data(I項目.Btn選択_クラス).mintFlag = 10 Or gudt項目Data(I項目.Btn選択_クラス).mintFlag = 11 Then
             Dim frmFREE As mFrmクラス選択 = New mFrmクラス選択()
 
             With frmFREE
                 ' "*" and ":" are removed from the field name before it goes to the dialog, so
                 ' "*クラス:" becomes "クラス".
-                .mstr名称 = Replace(Replace(gudt項目Data(12).mstrName, "*", ""), ":", "")
+                .mstr名称 = Replace(Replace(gudt項目Data(I項目.Btn選択_クラス).mstrName, "*", ""), ":", "")
                 .mintClass_Max = gudt検索条件.intClass_Max
                 .mudtClass_SET = gudt検索条件.udtClass_SET
-                .mintClass_S = gudt項目Data(12).mlngInitFrom
-                .mintClass_E = gudt項目Data(12).mlngInitTo
+                .mintClass_S = gudt項目Data(I項目.Btn選択_クラス).mlngInitFrom
+                .mintClass_E = gudt項目Data(I項目.Btn選択_クラス).mlngInitTo
 
                 .ShowDialog()
 
@@ -174,11 +174,11 @@ Partial Public Class frmH2540MT
     ''' -----------------------------------------------
     Sub Subレポート自由選択()
 
-        If gudt項目Data(14).mintFlag = 10 Or gudt項目Data(14).mintFlag = 11 Then
+        If gudt項目Data(I項目.Btn選択_レポート).mintFlag = 10 Or gudt項目Data(I項目.Btn選択_レポート).mintFlag = 11 Then
             Dim frm As mFrmレポート選択 = New mFrmレポート選択()
 
             With frm
-                .mstr名称 = Replace(Replace(gudt項目Data(14).mstrName, "*", ""), ":", "")
+                .mstr名称 = Replace(Replace(gudt項目Data(I項目.Btn選択_レポート).mstrName, "*", ""), ":", "")
                 .mstrReportCode = gudt検索条件.strReportCode 'レポートマスタCd
 
                 .ShowDialog()
@@ -203,11 +203,11 @@ Partial Public Class frmH2540MT
         Dim strCD_LIST As String
         Dim strNM_LIST As String
 
-        If gudt項目Data(16).mintFlag = 10 Or gudt項目Data(16).mintFlag = 11 Then
+        If gudt項目Data(I項目.Btn選択_品番).mintFlag = 10 Or gudt項目Data(I項目.Btn選択_品番).mintFlag = 11 Then
             Dim frmFREE As mFrm品番選択 = New mFrm品番選択()
 
             With frmFREE
-                .mstr名称 = Replace(Replace(gudt項目Data(16).mstrName, "*", ""), ":", "")
+                .mstr名称 = Replace(Replace(gudt項目Data(I項目.Btn選択_品番).mstrName, "*", ""), ":", "")
                 ' The dialog's mintBumon_Max carries the item-number count here. After a confirmed
                 ' pick it is written back to intHinban_Max.
                 .mintBumon_Max = gudt検索条件.intHinban_Max
@@ -289,10 +289,10 @@ Partial Public Class frmH2540MT
 
         With frmFREE
             .gobjcommDB = gobjCommDB
-            .mint店舗選択 = gudt項目Data(1).mintFlag '店舗
-            .mstr名称 = Replace(Replace(gudt項目Data(1).mstrName, "*", ""), ":", "")
-            .mintTenpo_S = gudt項目Data(1).mlngInitFrom
-            .mintTenpo_E = gudt項目Data(1).mlngInitTo
+            .mint店舗選択 = gudt項目Data(I項目.Btn選択_店舗).mintFlag '店舗
+            .mstr名称 = Replace(Replace(gudt項目Data(I項目.Btn選択_店舗).mstrName, "*", ""), ":", "")
+            .mintTenpo_S = gudt項目Data(I項目.Btn選択_店舗).mlngInitFrom
+            .mintTenpo_E = gudt項目Data(I項目.Btn選択_店舗).mlngInitTo
             .mintTenpo_Max = gudt検索条件.intTenpo_Max
 
             .gobjcommDB.mbln起動終了No_Log = True
@@ -345,11 +345,11 @@ Partial Public Class frmH2540MT
         Dim strNM_LIST As String
         Dim frmFREE As Frm部門選択.mFrm部門選択 = gFrm部門選択
 
-        If gudt項目Data(6).mintFlag = 10 Or gudt項目Data(6).mintFlag = 11 Then
+        If gudt項目Data(I項目.Btn選択_部門).mintFlag = 10 Or gudt項目Data(I項目.Btn選択_部門).mintFlag = 11 Then
             With frmFREE
                 .gobjcommDB = gobjCommDB
-                .mint部門選択 = gudt項目Data(6).mintFlag '部門
-                .mstr名称 = Replace(Replace(gudt項目Data(6).mstrName, "*", ""), ":", "")
+                .mint部門選択 = gudt項目Data(I項目.Btn選択_部門).mintFlag '部門
+                .mstr名称 = Replace(Replace(gudt項目Data(I項目.Btn選択_部門).mstrName, "*", ""), ":", "")
                 .mintBumon_Max = gudt検索条件.intBumon_Max
                 ' A group range is passed only when field 5's flag is 1. The start comes from
                 ' field 5's InitFrom. When field 5 has no To text, the end equals the start, which
@@ -362,8 +362,8 @@ Partial Public Class frmH2540MT
                         .mintGroup_E = gudt項目Data(5).mlngInitTo
                     End If
                 End If
-                .mintBumon_S = gudt項目Data(6).mlngInitFrom
-                .mintBumon_E = gudt項目Data(6).mlngInitTo
+                .mintBumon_S = gudt項目Data(I項目.Btn選択_部門).mlngInitFrom
+                .mintBumon_E = gudt項目Data(I項目.Btn選択_部門).mlngInitTo
 
                 .gobjcommDB.mbln起動終了No_Log = True
                 .ShowDialog()
