@@ -243,8 +243,8 @@ Public Module ModH2540MT_Main
     ''' <summary>品番選択の一行(品番・品名・選択)</summary>
     Public Structure gudt品番_SETDef
         Public strCd As String
-        Public strBNM As String
-        Public blnBSEL As Boolean
+        Public strHNM As String
+        Public blnHSEL As Boolean
     End Structure
 
     Public Structure gudt検索条件Def
@@ -305,7 +305,7 @@ Public Module ModH2540MT_Main
         Public strHINBAN_CD As String
         Public strHINBAN_NM As String
         Public intGroup_Max As Integer
-        Public udtBUMON_SET() As gudt品番_SETDef
+        Public udtHINBAN_SET() As gudt品番_SETDef
         Public udtGROUP_SET() As gudtCD_SETDef
         '売上数
         Public lngUriKosu_F As Long

@@ -44,8 +44,8 @@ Partial Public Class frmH2540MT
 
             Dim lstHINBAN As New List(Of Object)
             If .intHinban_Sel <> 0 Then
-                For Each udtHinban As gudt品番_SETDef In .udtBUMON_SET
-                    If udtHinban.blnBSEL Then lstHINBAN.Add(udtHinban.strCd.ToUpper)
+                For Each udtHinban As gudt品番_SETDef In .udtHINBAN_SET
+                    If udtHinban.blnHSEL Then lstHINBAN.Add(udtHinban.strCd.ToUpper)
                 Next
             End If
             .strHINBAN2 = fncSQL_IN("SYH.HINBAN", "HINBAN", lstHINBAN, mlstSQLParam)

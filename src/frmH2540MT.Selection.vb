@@ -208,11 +208,9 @@ Partial Public Class frmH2540MT
 
             With frmFREE
                 .mstr名称 = Replace(Replace(gudt項目Data(I項目.Btn選択_品番).mstrName, "*", ""), ":", "")
-                ' The dialog's mintBumon_Max carries the item-number count here. After a confirmed
-                ' pick it is written back to intHinban_Max.
-                .mintBumon_Max = gudt検索条件.intHinban_Max
+                .mintHinban_Max = gudt検索条件.intHinban_Max
                 .mintGroup_Max = gudt検索条件.intGroup_Max
-                .mudtBUMON_SET = gudt検索条件.udtBUMON_SET
+                .mudtHINBAN_SET = gudt検索条件.udtHINBAN_SET
                 .mudtGROUP_SET = gudt検索条件.udtGROUP_SET
 
                 ' When gintSwitchMakerSiire is 0, the maker code list is passed; any other value
@@ -242,8 +240,8 @@ Partial Public Class frmH2540MT
                 If .mblnOutFlag = True Then
                     strCD_LIST = "" : strNM_LIST = ""
                     gudt検索条件.intHinban_Sel = 0
-                    For intCnt = 0 To .mintBumon_Max - 1
-                        If .mudtBUMON_SET(intCnt).blnBSEL = True Then
+                    For intCnt = 0 To .mintHinban_Max - 1
+                        If .mudtHINBAN_SET(intCnt).blnHSEL = True Then
                             If strCD_LIST <> "" Then
                                 strCD_LIST = strCD_LIST & ","
                                 strNM_LIST = strNM_LIST & ","
@@ -252,8 +250,8 @@ Partial Public Class frmH2540MT
                             ' ab1 and cd2 become 'AB1','CD2'. The other lists here hold bare
                             ' numbers.
                             strCD_LIST = strCD_LIST & _
-                                "'" & .mudtBUMON_SET(intCnt).strCd.ToUpper & "'"
-                            strNM_LIST = strNM_LIST & .mudtBUMON_SET(intCnt).strBNM.Trim
+                                "'" & .mudtHINBAN_SET(intCnt).strCd.ToUpper & "'"
+                            strNM_LIST = strNM_LIST & .mudtHINBAN_SET(intCnt).strHNM.Trim
                             gudt検索条件.intHinban_Sel = gudt検索条件.intHinban_Sel + 1
                         End If
                     Next intCnt
@@ -261,9 +259,9 @@ Partial Public Class frmH2540MT
                     gudt検索条件.strHINBAN_CD = strCD_LIST
                     gudt検索条件.strHINBAN_NM = strNM_LIST
 
-                    gudt検索条件.intHinban_Max = .mintBumon_Max
+                    gudt検索条件.intHinban_Max = .mintHinban_Max
                     gudt検索条件.intGroup_Max = .mintGroup_Max
-                    gudt検索条件.udtBUMON_SET = .mudtBUMON_SET
+                    gudt検索条件.udtHINBAN_SET = .mudtHINBAN_SET
                     gudt検索条件.udtGROUP_SET = .mudtGROUP_SET
                 End If
 

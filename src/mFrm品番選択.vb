@@ -3,16 +3,16 @@ Imports Oracle.DataAccess.Client
 ''' <summary>
 ''' 品番選択: 会社の商品(SYOHN)の品番(名称 = MAX(NM))にチェックを付ける。
 ''' mstrMakerList のメーカー(gintSwitchMakerSiire &lt;&gt; 0 なら仕入先)と mstrBumonList の部門で絞る。空なら全件。
-''' 入力: mudtBUMON_SET / mintBumon_Max = 前回の選択(Nothing / 0 可)。
-''' OK 時: 一覧の一行ごとに一要素(blnBSEL = チェック)、mintBumon_Max = その件数。
+''' 入力: mudtHINBAN_SET / mintHinban_Max = 前回の選択(Nothing / 0 可)。
+''' OK 時: 一覧の一行ごとに一要素(blnHSEL = チェック)、mintHinban_Max = その件数。
 ''' mudtGROUP_SET・mintGroup_Max はそのまま返す。
 ''' </summary>
 Public Class mFrm品番選択
     Inherits mFrm選択Base
 
-    Public mintBumon_Max As Integer
+    Public mintHinban_Max As Integer
     Public mintGroup_Max As Integer
-    Public mudtBUMON_SET() As gudt品番_SETDef
+    Public mudtHINBAN_SET() As gudt品番_SETDef
     Public mudtGROUP_SET() As gudtCD_SETDef
     Public mstrMakerList As String
     Public mstrBumonList As String
@@ -36,10 +36,10 @@ Public Class mFrm品番選択
         Dim lstCd As New List(Of String)
         Dim intCnt As Integer
 
-        If mudtBUMON_SET Is Nothing Then Return lstCd
-        For intCnt = 0 To Math.Min(mintBumon_Max, mudtBUMON_SET.Length) - 1
-            If mudtBUMON_SET(intCnt).blnBSEL AndAlso mudtBUMON_SET(intCnt).strCd IsNot Nothing Then
-                lstCd.Add(mudtBUMON_SET(intCnt).strCd.Trim())
+        If mudtHINBAN_SET Is Nothing Then Return lstCd
+        For intCnt = 0 To Math.Min(mintHinban_Max, mudtHINBAN_SET.Length) - 1
+            If mudtHINBAN_SET(intCnt).blnHSEL AndAlso mudtHINBAN_SET(intCnt).strCd IsNot Nothing Then
+                lstCd.Add(mudtHINBAN_SET(intCnt).strCd.Trim())
             End If
         Next intCnt
         Return lstCd
@@ -51,11 +51,11 @@ Public Class mFrm品番選択
 
         For Each objRow As 選択Row In lstRow
             udtSET(intCnt).strCd = objRow.strCd
-            udtSET(intCnt).strBNM = objRow.strNM
-            udtSET(intCnt).blnBSEL = objRow.blnSEL
+            udtSET(intCnt).strHNM = objRow.strNM
+            udtSET(intCnt).blnHSEL = objRow.blnSEL
             intCnt = intCnt + 1
         Next
-        mudtBUMON_SET = udtSET
-        mintBumon_Max = lstRow.Count
+        mudtHINBAN_SET = udtSET
+        mintHinban_Max = lstRow.Count
     End Sub
 End Class
