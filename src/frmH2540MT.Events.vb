@@ -660,7 +660,7 @@ Partial Public Class frmH2540MT
 
     End Sub
 
-    Private Sub HeddaControl_GotFocus_2(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbn_投入日.GotFocus, rbn_指定日.GotFocus
+    Private Sub rbn_抽出方法_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbn_投入日.GotFocus, rbn_指定日.GotFocus
 
         If gblnFlgGuidMsg残す Then
             gblnFlgGuidMsg残す = False
@@ -706,7 +706,7 @@ Partial Public Class frmH2540MT
             Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
         End If
     End Sub
-    Private Sub HeddaControl_GotFocus_3(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbn_品番.GotFocus, rbn_商品コード.GotFocus
+    Private Sub rbn_並替順_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbn_品番.GotFocus, rbn_商品コード.GotFocus
 
         If gblnFlgGuidMsg残す Then
             gblnFlgGuidMsg残す = False
