@@ -2,7 +2,7 @@ Imports System.IO
 Imports SalesGridLayout
 Imports Xunit
 
-''' <summary>J8 CSV (F8), J9 PDF (F7), J10 print (F6), J11 detail print (F5), after a search.</summary>
+''' <summary>CSV (F8), PDF (F7), print (F6), detail print (F5), after a search.</summary>
 Public Class OutputTests
     Inherits ScreenTest
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports SalesGridLayout
 Imports Xunit
 
-''' <summary>J6 picture, J7 detail screen, J13 price change (F9), J14 environment settings (F17), J17 calendar.</summary>
+''' <summary>Picture, detail screen, price change (F9), environment settings (F17), calendar.</summary>
 Public Class RowActionTests
     Inherits ScreenTest
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports SalesGridLayout
 Imports Xunit
 
-''' <summary>J1 start, J12 no data yet, J15 F3/F13, J16 F1, J18 basis switch, J19 keys, and the screen definition file.</summary>
+''' <summary>Start, no data yet, F3/F13, F1, basis switch, keys, and the screen definition file.</summary>
 <Collection("screen")>
 Public Class ScreenTests
     Inherits ScreenTest

@@ -1,7 +1,7 @@
 Imports SalesGridLayout
 Imports Xunit
 
-''' <summary>J2 search (F12), J3 売上数 range, J4 buyer lookup, J5 sort.</summary>
+''' <summary>Search (F12), 売上数 range, buyer lookup, sort.</summary>
 Public Class SearchTests
     Inherits ScreenTest
 

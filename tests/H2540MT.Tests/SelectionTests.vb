@@ -1,7 +1,7 @@
 Imports SalesGridLayout
 Imports Xunit
 
-''' <summary>J3: the 選択 buttons' dialogs list the masters and narrow the next F12.</summary>
+''' <summary>The 選択 buttons' dialogs list the masters and narrow the next F12.</summary>
 Public Class SelectionTests
     Inherits ScreenTest
 
