@@ -58,8 +58,9 @@ Public Class frmH2540MT_設定
             .XmlCSV_WRITE_Last = gintIniCSV_WRITE_Last.ToString
             .XmlPDF_PATH = gstrIniPDF_PATH
         End With
-        If fncMainForm() IsNot Nothing Then
-            fncMainForm().subプリンター設定(CStr(cboPrinter.SelectedItem))
+        Dim frmMain As frmH2540MT = fncMainForm()
+        If frmMain IsNot Nothing Then
+            frmMain.subプリンター設定(CStr(cboPrinter.SelectedItem))
         End If
         DialogResult = DialogResult.OK
     End Sub
